@@ -5,7 +5,7 @@ Imports System.Text
 ''' arrays. Defaults are a comma delimiter, Shift_JIS and a header line. The last result is held in
 ''' the instance and returned by ToTable or ToArray.
 ''' </summary>
-Public Class CSVParser
+Public Class ImportDataReader
     Implements IDisposable
 
     ''カンマ区切りの時には分割文字(列の区切り文字)として,を設定

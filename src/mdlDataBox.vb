@@ -101,13 +101,13 @@ Module mdlDataBox
         Using cls As ImportDataReader = New ImportDataReader()
             With cls
                 .FileName = fileName
-                dt = .ReadToTable()
+                ' Copied before End Using, because disposing the reader clears the table it
+                ' returned. If ReadToTable returns Nothing, Copy throws NullReferenceException.
+                dt = .ReadToTable().Copy
             End With
         End Using
 
-        ' Returns a copy so the table outlives the reader disposed at End Using. If ReadToTable
-        ' returns Nothing, Copy throws NullReferenceException.
-        Return dt.Copy
+        Return dt
     End Function
 
     ''' <summary>
