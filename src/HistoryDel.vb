@@ -77,7 +77,7 @@ Public Class HistoryDel
                 End If
 
                 ''出力履歴を削除をする
-                rtn = kc.DelHistory(_serviceType + 1, _dt)
+                rtn = kc.DelHistory(_serviceType, _dt)
             End If
 
             Return rtn
@@ -292,7 +292,7 @@ Public Class HistoryDel
 
                 ' The reload runs whenever the user did not cancel, even if the delete failed or
                 ' nothing was checked. Rebinding the grid also clears every check box.
-                _dt = dbk.GetHistryRecord(_serviceType + 1)
+                _dt = dbk.GetHistryRecord(_serviceType)
 
                 If _dt.Rows.Count < 0 Then
 

@@ -1,21 +1,9 @@
 Public Class StartupFilesTests
-    Implements IDisposable
-
-    Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "wellenor-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(_folder)
-        mdlDataBox._ApplicationPath = _folder
-        clsLogger.LogFilePath = Path.Combine(_folder, "test.log")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(_folder, True)
-    End Sub
+    Inherits AppFolder
 
     <Fact>
     Public Sub LockFileOlderThanTenMinutesIsRemovedAndAFreshOneStays()
-        Dim lockFile = Path.Combine(_folder, "Melritia_LockFile.xml")
+        Dim lockFile = Path.Combine(Folder, "Melritia_LockFile.xml")
         Dim lock As New clsxml
         lock.xml_LockFile_Make()
         lock.xml_LockFile_Read()
@@ -29,7 +17,7 @@ Public Class StartupFilesTests
 
     <Fact>
     Public Sub ListingCsvIsReadWithItsRows()
-        Dim dt = mdlDataBox.DataReadProc(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "C_WelleNor.csv"))
+        Dim dt = mdlDataBox.DataReadProc(SampleCsv)
         Assert.Equal(3, dt.Rows.Count)
         Assert.Equal(101, dt.Rows(0)("物件番号"))
         Assert.Equal("住所2一丁目", dt.Rows(0)("住所2"))
@@ -39,9 +27,9 @@ Public Class StartupFilesTests
     <Fact>
     Public Sub AccountBoxesRefuseADeniedCharacter()
         Using form As New AccountSetForm
-            Dim onKeyPress = GetType(UtilityTextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim denied As New KeyPressEventArgs("#"c)
             Dim allowed As New KeyPressEventArgs("a"c)
+            Dim onKeyPress = GetType(UtilityTextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             onKeyPress.Invoke(form.txtUserName, {denied})
             onKeyPress.Invoke(form.txtUserName, {allowed})
             Assert.True(denied.Handled)
