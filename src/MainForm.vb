@@ -734,7 +734,7 @@ Public Class MainForm
             End If
 
             If DataCreateFinished Then
-                FtpHspassiverInfo.ftpHost = "ftp://203.0.113.10/"
+                FtpHspassiverInfo.ftpHost = My.Settings.FtpHost
                 FtpHspassiverInfo.filePath = _ApplicationPath & "\melritia\zip\" & _Melritia_UserName & ".zip"
                 FtpHspassiverInfo.ftpName = strService
                 FtpHspassiverInfo.ftpPassWord = ftppass

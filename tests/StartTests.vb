@@ -29,6 +29,55 @@ Public Class StartTests
         End Using
     End Sub
 
+    Private Shared Sub StoreAccount()
+        DBWrapper.SetMDBPassword()
+        Using db As New DBAccountMast
+            db.CreateMSTLoginAccount()
+            db.AddLoginAccount(New clsAccountMast With {.USER_NAME = User, .USER_PASSWORD = Password})
+            db.DBClose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StandaloneStartTakesTheVersionFromTheDatabaseFileName()
+        ' A sales database: the administrator page opens the sales pages of the stored account.
+        Using app As New AppProcess("db/B11ProDB.mdb")
+            StoreAccount()
+            app.Start()
+            Dim main = app.WaitWindow("＠dream-WelleNor")
+            Screen.Run("xdotool", "mousemove --window " & main & " 235 68 click 1")
+            Assert.True(Answer("管理者ページ表示", "Yes").Result)
+            Threading.Thread.Sleep(2000)
+            Assert.Equal({"http://admin.portal.example/sale/manage/logout", "http://admin.portal.example/sale/manage/" & User & "/" & Password},
+                         File.ReadAllLines(Path.Combine(app.Folder, "browser.log")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SwitchStartReadsTheCsvAndOutputsAtOnceThenEnds()
+        For Each switch In {"ce", "ch"}
+            Using app As New AppProcess()
+                StoreAccount()
+                app.Start(switch & " " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "C_WelleNor.csv"))
+                ' The HP output mode (ch) does not ask before the output.
+                If switch = "ce" Then Assert.True(Answer("CSVデータ出力開始", "Yes").Result)
+                Assert.True(Answer("連携確認", "OK").Result)
+                Assert.True(app.WaitExit())
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SettingsSwitchOpensOnlyTheOutputSettingsDialog()
+        Using app As New AppProcess()
+            StoreAccount()
+            app.Start("cs")
+            Assert.NotNull(app.WaitWindow("賃貸版出力設定"))
+            Click("終了")
+            Assert.True(app.WaitExit())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub StandaloneStartWithoutAMatchingDatabaseShowsTheStartErrorAndEnds()
         ' Three digits before ProDB do not name a version.

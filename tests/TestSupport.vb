@@ -23,24 +23,36 @@ Friend Module Screen
     Public Sub Click(button As String)
         Dim id = FindWindow(button)
         Assert.NotNull(id)
-        Run("xdotool", "mousemove --window " & id & " 5 5 click 1")
+        Threading.Thread.Sleep(500)
+        Run("xdotool", "mousemove 0 0 mousemove --window " & id & " 5 5 click 1")
         Threading.Thread.Sleep(1000)
     End Sub
 
-    ''' <summary>Clicks button of the message box titled title once it shows, from another thread.</summary>
-    Public Function Answer(title As String, button As String) As Threading.Tasks.Task
-        Return Threading.Tasks.Task.Run(Sub()
-                                              If FindWindow(title) IsNot Nothing Then Click(button)
-                                          End Sub)
+    ''' <summary>
+    ''' From another thread, clicks button of the message box titled title once it shows; its result
+    ''' tells whether it showed. When it does not, OK is clicked, should another box block the test.
+    ''' </summary>
+    Public Function Answer(title As String, button As String) As Threading.Tasks.Task(Of Boolean)
+        Return Threading.Tasks.Task.Run(Function()
+                                             Dim shown = FindWindow(title, 30) IsNot Nothing
+                                             Click(If(shown, button, "OK"))
+                                             Return shown
+                                         End Function)
     End Function
 
     Public Function Run(command As String, arguments As String) As String
-        Dim info As New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using p = Process.Start(info)
-            Dim text = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return text
-        End Using
+        Dim p = StartProcess(New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return text
+    End Function
+
+    ''' <summary>
+    ''' The framework's Process.Start, late bound: the program's exe holds a System.Diagnostics.Process
+    ''' stand-in of its own that these tests see too.
+    ''' </summary>
+    Public Function StartProcess(info As ProcessStartInfo) As Object
+        Return GetType(ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process").GetMethod("Start", {GetType(ProcessStartInfo)}).Invoke(Nothing, {info})
     End Function
 
     ''' <summary>Calls a private member of the program's own classes.</summary>
@@ -84,13 +96,16 @@ End Class
 Friend Class AppProcess
     Inherits AppFolder
 
-    Private _process As Process
+    Private _process As Object
 
     ''' <param name="files">files to create empty beside the exe, such as "db/C11ProDB.mdb"</param>
     Public Sub New(ParamArray files() As String)
+        Portal.Start()
         For Each f In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
             File.Copy(f, Path.Combine(Folder, Path.GetFileName(f)))
         Next
+        Dim config = Path.Combine(Folder, "WelleNor.exe.config")
+        File.WriteAllText(config, File.ReadAllText(config).Replace("ftp://203.0.113.10/", FtpHost))
         For Each f In files
             Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(Folder, f)))
             File.WriteAllText(Path.Combine(Folder, f), "")
@@ -100,11 +115,14 @@ Friend Class AppProcess
     Public Sub Start(Optional arguments As String = "")
         Dim info As New ProcessStartInfo("mono", ("WelleNor.exe " & arguments).Trim()) With {.WorkingDirectory = Folder, .UseShellExecute = False}
         info.EnvironmentVariables("MONO_IOMAP") = "all"
-        _process = Process.Start(info)
+        info.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & WebPort
+        info.EnvironmentVariables("PATH") = Path.Combine(RepoRoot, "stubs", "browser") & ":" & Environment.GetEnvironmentVariable("PATH")
+        info.EnvironmentVariables("BROWSER_LOG") = Path.Combine(Folder, "browser.log")
+        _process = StartProcess(info)
     End Sub
 
     Public Function WaitWindow(title As String, Optional seconds As Integer = 60) As String
-        Return FindWindow(title, seconds, Function() Not _process.HasExited)
+        Return FindWindow(title, seconds, Function() Not CBool(_process.HasExited))
     End Function
 
     Public Function WaitExit(Optional seconds As Integer = 30) As Boolean

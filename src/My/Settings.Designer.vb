@@ -60,6 +60,16 @@ Namespace My
                 Return CType(Me("ExclusiveConnection"), String)
             End Get
         End Property
+
+        '''<summary>ポータルのアップロード先 FTP ホスト</summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("ftp://203.0.113.10/")> _
+        Public ReadOnly Property FtpHost() As String
+            Get
+                Return CType(Me("FtpHost"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
