@@ -497,7 +497,7 @@ Public Class BukkenOption
     End Try
   End Sub
 
-  Private Sub chkAddress_CheckedChanged(sender As System.Object, e As System.EventArgs)
+  Private Sub chkAddress_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkAddress.CheckedChanged
     m_ChkEvent = True
   End Sub
 

@@ -580,7 +580,7 @@ Public Class MainForm
             Dim index As Integer = DataGridView2.FirstDisplayedScrollingRowIndex
             Dim status As Integer
             Dim SelectMode As Boolean
-            status = 0
+            status = 1
             SelectMode = True
             If StrConv(clickButton.Text, VbStrConv.Narrow) = "ﾘｾｯﾄ" Then
                 status = 1
