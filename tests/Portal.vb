@@ -23,13 +23,17 @@ Friend Module Portal
         If _servers IsNot Nothing Then Return
         Directory.CreateDirectory(FtpRoot)
         Dim service = Path.Combine(RepoRoot, "stubs", "PortalService", "bin", "Debug", "net48", "PortalService.exe")
-        _servers = {StartProcess(New ProcessStartInfo("mono", """" & service & """ " & WebPort & " " & User & " " & Password) With {.UseShellExecute = False}),
-                    StartProcess(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p " & FtpPort & " -u rentportal -P " & FtpPassword & " -w -d """ & FtpRoot & """") With {.UseShellExecute = False})}
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
-                                                             For Each server In _servers
-                                                                 server.Kill()
-                                                             Next
-                                                         End Sub
+        _servers = {StartProcess(New ProcessStartInfo("mono", """" & service & """ " & WebPort & " " & User & " " & Password) With {.UseShellExecute = False, .RedirectStandardOutput = True}),
+                    StartProcess(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p " & FtpPort & " -u rentportal -P " & FtpPassword & " -w -d """ & FtpRoot & """") With {.UseShellExecute = False, .RedirectStandardError = True})}
+        _servers(0).BeginOutputReadLine()
+        _servers(1).BeginErrorReadLine()
+        Dim stopServers As EventHandler = Sub()
+                                              For Each server In _servers
+                                                  If Not server.HasExited Then server.Kill()
+                                              Next
+                                          End Sub
+        AddHandler AppDomain.CurrentDomain.DomainUnload, stopServers
+        AddHandler AppDomain.CurrentDomain.ProcessExit, stopServers
         For Each port In {WebPort, FtpPort}
             Dim until = DateTime.Now.AddSeconds(30)
             Do
