@@ -6,11 +6,7 @@ Public Class PortalTests
 
     Public Sub New()
         Portal.Start()
-        DBWrapper.SetMDBPassword()
-        Using db As New DBAccountMast
-            db.CreateMSTLoginAccount()
-            db.DBClose()
-        End Using
+        PrepareAccountTable(False)
         mdlDataBox._intSoftType = 1
         mdlDataBox._HpOutputMode = False
         mdlDataBox._Melritia_UserName = User

@@ -19,22 +19,9 @@ Public Class StartTests
     <Fact>
     Public Sub StartWithNoStoredAccountAsksForTheLoginAccount()
         Using app As New AppProcess("B_db/B11SimDB.mdb")
-            DBWrapper.SetMDBPassword()
-            Using db As New DBAccountMast
-                db.CreateMSTLoginAccount()
-                db.DBClose()
-            End Using
+            AppFolder.PrepareAccountTable(False)
             app.Start()
             Assert.NotNull(app.WaitWindow("アカウント設定"))
-        End Using
-    End Sub
-
-    Private Shared Sub StoreAccount()
-        DBWrapper.SetMDBPassword()
-        Using db As New DBAccountMast
-            db.CreateMSTLoginAccount()
-            db.AddLoginAccount(New clsAccountMast With {.USER_NAME = User, .USER_PASSWORD = Password})
-            db.DBClose()
         End Using
     End Sub
 
@@ -42,7 +29,7 @@ Public Class StartTests
     Public Sub StandaloneStartTakesTheVersionFromTheDatabaseFileName()
         ' A sales database: the administrator page opens the sales pages of the stored account.
         Using app As New AppProcess("db/B11ProDB.mdb")
-            StoreAccount()
+            AppFolder.PrepareAccountTable(True)
             app.Start()
             Dim main = app.WaitWindow("＠dream-WelleNor")
             Screen.Run("xdotool", "mousemove --window " & main & " 235 68 click 1")
@@ -57,7 +44,7 @@ Public Class StartTests
     Public Sub SwitchStartReadsTheCsvAndOutputsAtOnceThenEnds()
         For Each switch In {"ce", "ch"}
             Using app As New AppProcess()
-                StoreAccount()
+                AppFolder.PrepareAccountTable(True)
                 app.Start(switch & " " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "C_WelleNor.csv"))
                 ' The HP output mode (ch) does not ask before the output.
                 If switch = "ce" Then Assert.True(Answer("CSVデータ出力開始", "Yes").Result)
@@ -70,7 +57,7 @@ Public Class StartTests
     <Fact>
     Public Sub SettingsSwitchOpensOnlyTheOutputSettingsDialog()
         Using app As New AppProcess()
-            StoreAccount()
+            AppFolder.PrepareAccountTable(True)
             app.Start("cs")
             Assert.NotNull(app.WaitWindow("賃貸版出力設定"))
             Click("終了")

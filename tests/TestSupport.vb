@@ -78,6 +78,19 @@ Public MustInherit Class AppFolder
         clsLogger.LogFilePath = Path.Combine(Folder, "test.log")
     End Sub
 
+    ''' <summary>
+    ''' The database as a first start leaves it: password set and account table made, holding the
+    ''' test account when withAccount is True.
+    ''' </summary>
+    Friend Shared Sub PrepareAccountTable(withAccount As Boolean)
+        DBWrapper.SetMDBPassword()
+        Using db As New DBAccountMast
+            db.CreateMSTLoginAccount()
+            If withAccount Then db.AddLoginAccount(New clsAccountMast With {.USER_NAME = User, .USER_PASSWORD = Password})
+            db.DBClose()
+        End Using
+    End Sub
+
     Protected Shared ReadOnly Property SampleCsv As String
         Get
             Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "C_WelleNor.csv")

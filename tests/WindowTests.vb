@@ -6,12 +6,7 @@ Public Class WindowTests
     Inherits AppFolder
 
     Public Sub New()
-        DBWrapper.SetMDBPassword()
-        Using db As New DBAccountMast
-            db.CreateMSTLoginAccount()
-            db.AddLoginAccount(New clsAccountMast With {.USER_NAME = User, .USER_PASSWORD = Password})
-            db.DBClose()
-        End Using
+        PrepareAccountTable(True)
         mdlDataBox._blnIndividualStart = True
         mdlDataBox._OptionSetMode = False
         mdlDataBox._HpOutputMode = False
