@@ -506,7 +506,7 @@ Public Class MainForm
             Me.開くToolStripMenuItem.Enabled = False
             strPath = Me.DataOpenProc
             If strPath = String.Empty Then Exit Sub
-            Dim filesearchstr As Integer = strPath.LastIndexOf("\")
+            Dim filesearchstr As Integer = strPath.LastIndexOfAny({"\"c, "/"c})
             Dim filename As String = strPath.Substring(filesearchstr + 1)
             If _intSoftType = 1 Then
                 If Not filename.Equals("C_WelleNor.csv") Then

@@ -35,12 +35,27 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub OpenedListingsAlreadyOutputForThisVersionAreMarked()
+    Public Sub OpenRefusesAnotherFileThenMarksTheListingsAlreadyOutputForThisVersion()
         Insert(Record(1, 1, 101), Record(2, 2, 102))
         mdlDataBox._intSoftType = 1
         mdlDataBox._HpOutputMode = False
         Using form As New MainForm
-            CallPrivate(form, "ReadFile", SampleCsv)
+            ' Picks csv in the open dialog, which starts at the file last opened (Mono hands it back as
+            ' a / path), and tells whether the refusal showed within the seconds given.
+            Dim pick = Function(csv As String, seconds As Integer)
+                           GetType(MainForm).GetField("_filepath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, csv)
+                           Dim refused = Task.Run(Function()
+                                                      Screen.Run("xdotool", "sleep 1 key --window " & FindWindow("Open") & " Return")
+                                                      Dim shown = FindWindow("読み込み失敗", seconds) IsNot Nothing
+                                                      If shown Then Click("OK")
+                                                      Return shown
+                                                  End Function)
+                           form.openToolButton.PerformClick()
+                           Return refused.Result
+                       End Function
+            Assert.True(pick(Path.Combine(Path.GetDirectoryName(SampleCsv), "MelritiaDel.csv"), 30))
+            Assert.Null(form.DataGridView2.DataSource)
+            Assert.False(pick(SampleCsv, 5))
             Dim dt = CType(form.DataGridView2.DataSource, DataTable)
             Assert.Equal({1, 0, 0}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("ステータス"))))
             Assert.Equal("10101", dt.Rows(0)("レインズ番号"))
