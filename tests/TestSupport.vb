@@ -98,6 +98,9 @@ Public MustInherit Class AppFolder
     End Property
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        ' Hands this process's pending window requests to the X server, so that the windows of the
+        ' forms a test closed are gone before the next test looks for a window by its title.
+        Application.DoEvents()
         Directory.Delete(Folder, True)
     End Sub
 End Class
