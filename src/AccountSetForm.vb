@@ -96,7 +96,7 @@ Public Class AccountSetForm
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("エラーが発生しました。", "アカウント設定画面", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Enabled = True
             Me.Cursor = Cursors.Default
@@ -169,6 +169,8 @@ Public Class AccountSetForm
     ''' <remarks></remarks>
     Private Sub DisposeDBInstance()
 
+        ' Nothing when the constructor threw in Load.
+        If _dbAccountInfo Is Nothing Then Exit Sub
         _dbAccountInfo.DBClose()
         _dbAccountInfo.Dispose()
         _dbAccountInfo = Nothing

@@ -22,9 +22,9 @@ Public MustInherit Class DBWrapper
     ''' .NET Framework の multi-purpose ガベージ コレクションの為のDispose pattern
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
-        ' Only sets the flag. The connection, reader and transaction are released by AllClose, not
-        ' here.
+        ' Releases the connection, reader and transaction as AllClose does.
         If Not Me.disposedValue Then
+            If disposing Then AllClose()
         End If
         Me.disposedValue = True
     End Sub
@@ -55,7 +55,7 @@ Public MustInherit Class DBWrapper
             _conn = oleConn
             _isNewConn = False
         End If
-        ' Only ExecuteNonQuery attaches this transaction to its commands.
+        ' Every command attaches this transaction while it is pending.
         If Not oleTran Is Nothing Then _oleDbTran = oleTran
     End Sub
 #End Region
@@ -96,9 +96,13 @@ Public MustInherit Class DBWrapper
     'OleDbTransaction を中止します。
     Protected Sub RollBack()
         Try
-            ' Does nothing when there is no transaction. The reference is kept after rollback and
-            ' is disposed by AllClose.
-            If Not _oleDbTran Is Nothing Then _oleDbTran.Rollback()
+            ' Does nothing when there is no transaction. The completed transaction is released, so
+            ' later commands run outside it.
+            If Not _oleDbTran Is Nothing Then
+                _oleDbTran.Rollback()
+                _oleDbTran.Dispose()
+                _oleDbTran = Nothing
+            End If
         Catch ex As Exception
             Throw (ex)
         End Try
@@ -108,9 +112,13 @@ Public MustInherit Class DBWrapper
     'ペンディング中の変更をコミットし、OleDbTransaction を完了します。
     Protected Sub Comit()
         Try
-            ' Does nothing when there is no transaction. The reference is kept after commit and is
-            ' disposed by AllClose.
-            If Not _oleDbTran Is Nothing Then _oleDbTran.Commit()
+            ' Does nothing when there is no transaction. The completed transaction is released, so
+            ' later commands run outside it.
+            If Not _oleDbTran Is Nothing Then
+                _oleDbTran.Commit()
+                _oleDbTran.Dispose()
+                _oleDbTran = Nothing
+            End If
         Catch ex As Exception
             Throw (ex)
         End Try
@@ -289,10 +297,10 @@ Public MustInherit Class DBWrapper
             Dim result As Object
             result = GetField(str)
             If result Is Nothing Then Return False
-            ' A number counts as True only when CInt gives 1. Text counts as True only for "true",
-            ' "True" or "TRUE".
+            ' A number counts as True when it is not 0, so Access's -1 for Yes is True. Text counts
+            ' as True only for "true", "True" or "TRUE".
             If IsNumeric(result) Then
-                Return CBool(IIf(CInt(result) = 1, True, False))
+                Return CBool(IIf(CInt(result) <> 0, True, False))
             Else
                 If result.ToString = "true" Or result.ToString = "True" Or result.ToString = "TRUE" Then
                     Return True
@@ -316,10 +324,12 @@ Public MustInherit Class DBWrapper
             Using oleDbCmd As New OleDb.OleDbCommand
                 With oleDbCmd
                     .Connection = _conn
+                    If Not _oleDbTran Is Nothing Then .Transaction = _oleDbTran
                     .CommandText = sql
-                    ' No row gives Nothing, which CInt turns into 0. A DBNull result throws
-                    ' InvalidCastException.
-                    intId = CInt(.ExecuteScalar)
+                    ' No row gives Nothing and a DBNull result, such as MAX over no rows, gives
+                    ' DBNull; both are returned as 0.
+                    Dim result As Object = .ExecuteScalar
+                    intId = If(IsDBNull(result), 0, CInt(result))
                 End With
             End Using
             Return intId
@@ -337,10 +347,12 @@ Public MustInherit Class DBWrapper
             Using oleDbCmd As New OleDb.OleDbCommand
                 With oleDbCmd
                     .Connection = _conn
+                    If Not _oleDbTran Is Nothing Then .Transaction = _oleDbTran
                     .CommandText = sql
                     ' The reader stays open after the command is disposed and is held in
-                    ' _oleDbReader until ReaderClose or AllClose. A second call overwrites the
-                    ' field without closing the first reader.
+                    ' _oleDbReader until ReaderClose or AllClose. A second call closes the first
+                    ' reader before it takes its place.
+                    If Not _oleDbReader Is Nothing Then _oleDbReader.Close()
                     _oleDbReader = .ExecuteReader()
                 End With
             End Using
@@ -357,6 +369,7 @@ Public MustInherit Class DBWrapper
         Dim _dt As New DataTable
         Try
             Using oleDBCmd As New OleDb.OleDbCommand(sql, _conn)
+                If Not _oleDbTran Is Nothing Then oleDBCmd.Transaction = _oleDbTran
                 Using oleDbAdp As New OleDb.OleDbDataAdapter(oleDBCmd)
                     Try
                         ' Fill leaves an already open connection open.
@@ -381,6 +394,7 @@ Public MustInherit Class DBWrapper
     Protected Sub AdapterFill(ByVal sql As String, ByRef datatable As DataTable)
         Try
             Using oleDBCmd As New OleDb.OleDbCommand(sql, _conn)
+                If Not _oleDbTran Is Nothing Then oleDBCmd.Transaction = _oleDbTran
                 Using oleDbAdp As New OleDb.OleDbDataAdapter(oleDBCmd)
                     Try
                         ' Fill appends to the rows already in datatable, so datatable must not be
@@ -458,11 +472,10 @@ Public MustInherit Class DBWrapper
             _oleDbTran = Nothing
             _oleDbReader = Nothing
             _oleDbAdapter = Nothing
-            ' The connection is closed and disposed even when it came from the caller, because
-            ' _isNewConn is not consulted. A connection that is already closed is only dropped,
-            ' not disposed.
+            ' Only a connection this instance opened is closed and disposed; one that came from
+            ' the caller is only dropped, as is one that is already closed.
             If Not _conn Is Nothing Then
-                If _conn.State <> ConnectionState.Closed Then
+                If _isNewConn AndAlso _conn.State <> ConnectionState.Closed Then
                     _conn.Close()
                     _conn.Dispose()
                 End If
@@ -525,6 +538,10 @@ Public MustInherit Class DBWrapper
             "エラー情報:" & ex.Message.ToString & vbCrLf & _
             "上記エラーをお問い合わせ下さい", MsgBoxStyle.Exclamation, "システムエラー")
             Return False
+        Finally
+            ' conn is still set only when a step after its creation failed, such as the ALTER
+            ' statement; the exclusive connection is released then too.
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
         Return True
     End Function

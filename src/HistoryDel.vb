@@ -78,6 +78,9 @@ Public Class HistoryDel
 
                 ''出力履歴を削除をする
                 rtn = kc.DelHistory(_serviceType, _dt)
+                If Not rtn Then
+                    MessageBox.Show("出力履歴の削除に失敗しました。", "削除失敗", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
             End If
 
             Return rtn
@@ -85,6 +88,7 @@ Public Class HistoryDel
 
         Catch ex As Exception
 
+            System.Windows.Forms.MessageBox.Show(ex.Message)
             Return False
         End Try
 
@@ -212,7 +216,7 @@ Public Class HistoryDel
 
             ' The typed digits are a prefix match, and only the first row in grid order is taken.
             ' For example, "12" selects "1234" if it comes before "1299".
-            If Regex.IsMatch(grdBukken.Rows(i).Cells("BUKKEN_NO").Value.ToString(), "^" & txtNo.Text) Then
+            If Regex.IsMatch(grdBukken.Rows(i).Cells("BUKKEN_NO").Value.ToString(), "^" & Regex.Escape(txtNo.Text)) Then
 
                 grdBukken.Rows(i).Selected = True
                 ' Scrolls so the matched row sits at the top of the visible area.
@@ -294,7 +298,7 @@ Public Class HistoryDel
                 ' nothing was checked. Rebinding the grid also clears every check box.
                 _dt = dbk.GetHistryRecord(_serviceType)
 
-                If _dt.Rows.Count < 0 Then
+                If _dt.Rows.Count = 0 Then
 
                     txtNo.Enabled = False
 

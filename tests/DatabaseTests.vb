@@ -111,7 +111,7 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub HistoryDeleteThatFailsPartWayIsRolledBack()
+    Public Sub HistoryDeleteThatFailsPartWayIsRolledBackAndTheDialogSaysSo()
         Insert(Record(1, 1, 101))
         Using db As New DBBukkenRecord
             Dim history = db.GetHistryRecord(1)
@@ -121,10 +121,23 @@ Public Class DatabaseTests
             Assert.Equal(1, db.CheckBukkenRecordCount(101, 1))
             db.DBClose()
         End Using
+
+        ' A database that refuses the delete.
+        ExecuteSql("CREATE TRIGGER KeepHistory BEFORE DELETE ON RECORD_TABLE BEGIN SELECT RAISE(ABORT, 'kept'); END")
+        Using form As New HistoryDel With {.ServiceType = 1}
+            form.Show()
+            form.btnAll.Checked = True
+            Dim yes = Answer("出力履歴削除", "Yes")
+            Dim failed = Answer("削除失敗", "OK")
+            form.btnDel.PerformClick()
+            Assert.True(yes.Result)
+            Assert.True(failed.Result)
+            Assert.Equal(1, form.grdBukken.Rows.Count)
+        End Using
     End Sub
 
     <Fact>
-    Public Sub WrongDatabasePasswordIsRefused()
+    Public Sub WrongDatabasePasswordIsRefusedAndAFailedPasswordChangeLeavesTheFileFree()
         ' The OleDb connection as the program is built with it.
         Dim connectionType = GetType(DBWrapper).Assembly.GetType("System.Data.OleDb.OleDbConnection")
         Dim settings = Global.WelleNor.My.Settings.OleDbConnection.Replace("@DataSource@", Path.Combine(Folder, "melritia", "db", "WelleNorDB.mdb"))
@@ -136,6 +149,12 @@ Public Class DatabaseTests
         right.Open()
         Assert.Equal(ConnectionState.Open, right.State)
         right.Close()
+
+        ' The password is set already, so a change from no password fails.
+        Dim failed = Answer("システムエラー", "OK")
+        Assert.False(DBWrapper.SetMDBPassword())
+        Assert.True(failed.Result)
+        Assert.Equal(0, DatabaseHandles())
     End Sub
 
 End Class

@@ -91,6 +91,27 @@ Public MustInherit Class AppFolder
         End Using
     End Sub
 
+    Private ReadOnly Property DatabaseFile As String
+        Get
+            Return Path.Combine(Folder, "melritia", "db", "WelleNorDB.mdb")
+        End Get
+    End Property
+
+    ''' <summary>Runs sql on the test database through the OleDb types the program is built with.</summary>
+    Friend Sub ExecuteSql(sql As String)
+        Dim types = GetType(DBWrapper).Assembly
+        Dim connection = Activator.CreateInstance(types.GetType("System.Data.OleDb.OleDbConnection"))
+        connection.ConnectionString = Global.WelleNor.My.Settings.OleDbConnection.Replace("@DataSource@", DatabaseFile).Replace("@Password@", mdlDataBox.DATABASE_PASSWORD)
+        connection.Open()
+        Activator.CreateInstance(types.GetType("System.Data.OleDb.OleDbCommand"), {sql, connection}).ExecuteNonQuery()
+        connection.Close()
+    End Sub
+
+    ''' <summary>How many files this process holds open on the test database.</summary>
+    Friend Function DatabaseHandles() As Integer
+        Return Screen.Run("sh", "-c ""ls -l /proc/$PPID/fd""").Split(ControlChars.Lf).Count(Function(l) l.EndsWith(DatabaseFile))
+    End Function
+
     Protected Shared ReadOnly Property SampleCsv As String
         Get
             Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "C_WelleNor.csv")
