@@ -85,6 +85,8 @@ Public Class BukkenOption
 
     Catch ex As Exception
       MessageBox.Show("画面表示中にエラーが発生しました。", "出力設定", MessageBoxButtons.OK, MessageBoxIcon.Error)
+      ' Loading alone does not count as a change, even when it failed part-way.
+      m_ChkEvent = False
       ' After a load error only btnEnd stays usable, so a partly built grid cannot be saved.
       TabControl1.Enabled = False
       btnSave.Enabled = False

@@ -99,8 +99,7 @@ Public Class ImportDataReader
                 Me._toTable = New DataTable()
             End If
             ' Clear removes rows but keeps the columns from any earlier read. If the read fails,
-            ' the exception is only logged and this cleared table is returned, so callers get old
-            ' columns with no rows.
+            ' the exception is logged and passed on to the caller.
             Me._toTable.Clear()
 
             'TextFieldParserオブジェクトを作成
@@ -109,6 +108,8 @@ Public Class ImportDataReader
                     '区切り文字はコンマとする
                     .TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
                     .Delimiters = Me._delimiters
+                    .HasFieldsEnclosedInQuotes = Me._hasFieldsEnclosedInQuotes
+                    .CommentTokens = Me._commentTokens
 
                     'データをCSVから読み込んだDataTableにコピー
                     Dim table As DataTable = New DataTable()
@@ -130,8 +131,9 @@ Public Class ImportDataReader
                                 'テーブルにデータを登録
                                 For Each column As String In fieldData
                                     ' The type is chosen from the raw header text, so a repeated
-                                    ' "バス" also becomes Integer. An empty or non-numeric field in
-                                    ' an Integer column makes Rows.Add throw, which ends the read.
+                                    ' "バス" also becomes Integer. An empty field in an Integer
+                                    ' column is read as DBNull; a non-numeric one makes Rows.Add
+                                    ' throw, which ends the read.
                                     Select Case column
                                         Case "物件番号"
                                             table.Columns.Add(DuplicationCheckHeader(table.Columns, column), GetType(Integer))
@@ -161,6 +163,9 @@ Public Class ImportDataReader
                         Else
                             ' A line with more fields than there are columns throws. A line with
                             ' fewer fields leaves the remaining columns null.
+                            For c As Integer = 0 To Math.Min(fieldData.Length, table.Columns.Count) - 1
+                                If fieldData(c) = "" AndAlso table.Columns(c).DataType IsNot GetType(String) Then fieldData(c) = Nothing
+                            Next
                             table.Rows.Add(fieldData)
                         End If
                         lineCount = lineCount + 1
@@ -176,6 +181,7 @@ Public Class ImportDataReader
             End Using
         Catch ex As Exception
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod().Name, ex, Nothing, "", 0)
+            Throw
         Finally
 
         End Try
@@ -202,7 +208,7 @@ Public Class ImportDataReader
 
     ''' <summary>
     ''' Each element is the String() of one line, including the header; HasHedingLine is not applied
-    ''' here. Errors are logged, and the cleared list is returned.
+    ''' here. Errors are logged and passed on to the caller.
     ''' </summary>
     Public Overridable Function ReadToArray() As ArrayList
         Try
@@ -217,6 +223,8 @@ Public Class ImportDataReader
                     ' 区切り文字はカンマとする
                     .TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
                     .Delimiters = Me._delimiters
+                    .HasFieldsEnclosedInQuotes = Me._hasFieldsEnclosedInQuotes
+                    .CommentTokens = Me._commentTokens
 
                     Dim array As New ArrayList()
 
@@ -234,6 +242,7 @@ Public Class ImportDataReader
             End Using
         Catch ex As Exception
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod().Name, ex, Nothing, "", 0)
+            Throw
         Finally
         End Try
         Return Me._toArray

@@ -234,7 +234,8 @@ Public Class clsLogger
     Private Shared Function PutLogWork(ByVal filePath As String, ByVal msg As String) As Exception
 
         Dim result As Exception = Nothing
-        Dim mutex As New Mutex
+        ' One mutex for every call, so writers on other threads wait for each other.
+        Static mutex As New Mutex
 
         ' 作成モード(ファイルが存在しない場合は新規作成/ファイルが存在する場合は追記)
         Dim fm As FileMode = System.IO.FileMode.CreateNew
@@ -262,11 +263,11 @@ Public Class clsLogger
                 ' ログメッセージ
                 sb.Append(msg)
 
-                ' ログフラッシュ
-                sw.Flush()
-
                 ' ログ書込
                 tw.WriteLine(sb.ToString)
+
+                ' ログフラッシュ
+                sw.Flush()
 
                 ' リリース
                 sb = Nothing

@@ -331,7 +331,7 @@ Public Class MainForm
 
         ToolStripLabel5.Text = "読込ファイル名:"
 
-        DataGridView2.DataSource = ""
+        DataGridView2.DataSource = New DataTable
         toolstriplbOutPutCount.Text = Me.SelectBukkenCount
 
     End Sub
@@ -483,6 +483,8 @@ Public Class MainForm
 
         Catch ex As Exception
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod.Name, ex, Nothing, "", 0)
+            MessageBox.Show(ex.Message, "読み込み失敗", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            ToolStripStatusLabel1.Text = "読込に失敗しました。"
 
         Finally
             If dt IsNot Nothing Then
@@ -617,6 +619,7 @@ Public Class MainForm
         '-------------------------------------------------------------------------------
         Dim ver As New VersionForm
         ver.ShowDialog()
+        ver.Dispose()
     End Sub
 
     Private Function CheckRowCount() As Boolean
@@ -725,11 +728,11 @@ Public Class MainForm
 
             If _intSoftType = 1 Then
                 strService = "rentportal"
-                ftppass = "YOUR_FTP_PASSWORD"
+                ftppass = My.Settings.RentFtpPassword
                 intService = 1
             Else
                 strService = "saleportal"
-                ftppass = "YOUR_FTP_PASSWORD"
+                ftppass = My.Settings.SaleFtpPassword
                 intService = 2
             End If
 
@@ -772,11 +775,11 @@ Public Class MainForm
                         Call SelectReset(Me.DataGridView2, False)
                     End If
                 Else
-                    If System.IO.File.Exists(_ApplicationPath & "\melritia\MelritiaCsvData\" & _Melritia_UserName & ".zip") Then
+                    If System.IO.File.Exists(_ApplicationPath & "\melritia\zip\" & _Melritia_UserName & ".zip") Then
                         If System.IO.Directory.Exists(_ApplicationPath & "\melritia\MelritiaCsvData") Then
                             clsFolderClass.DeleteDirectory(_ApplicationPath & "\melritia\MelritiaCsvData")
                         End If
-                        If System.IO.File.Exists(_ApplicationPath & "\melritia\zip") Then
+                        If System.IO.Directory.Exists(_ApplicationPath & "\melritia\zip") Then
                             clsFolderClass.DeleteDirectory(_ApplicationPath & "\melritia\zip")
                         End If
                     End If
@@ -838,6 +841,7 @@ Public Class MainForm
                 Windows.Forms.MessageBox.Show(Me, "出力処理に失敗しました。", "ポータル出力", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
+            If _clsProgressBox IsNot Nothing Then _clsProgressBox.Close()
             MessageBox.Show("ポータル出力でエラーが発生しました。", "ポータル出力", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod.Name, ex, Nothing, "", 0)
             Exit Sub
@@ -1234,10 +1238,10 @@ Public Class MainForm
             Dim url As String
             If intService = 1 Then
                 System.Diagnostics.Process.Start("http://admin.portal.example/rent/manage/logout")
-                url = "http://admin.portal.example/rent/manage/" & _Melritia_UserName & "/" & _Melritia_Password
+                url = "http://admin.portal.example/rent/manage/" & Uri.EscapeDataString(_Melritia_UserName) & "/" & Uri.EscapeDataString(_Melritia_Password)
             Else
                 System.Diagnostics.Process.Start("http://admin.portal.example/sale/manage/logout")
-                url = "http://admin.portal.example/sale/manage/" & _Melritia_UserName & "/" & _Melritia_Password
+                url = "http://admin.portal.example/sale/manage/" & Uri.EscapeDataString(_Melritia_UserName) & "/" & Uri.EscapeDataString(_Melritia_Password)
             End If
             System.Diagnostics.Process.Start(url)
         Catch ex As Exception

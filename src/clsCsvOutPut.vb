@@ -1603,10 +1603,10 @@ Public Class clsCsvOutPut
                                         TmpCol = "徒歩3"
                                 End Select
 
-                                ' Negative minutes are written as "NULL". The matching
+                                ' Empty or negative minutes are written as "NULL". The matching
                                 ' _Melritia_BusWalk flag hides both the bus and the walk value for
                                 ' that route.
-                                If CInt(dv(i)(TmpCol)) >= 0 Then
+                                If Not IsDBNull(dv(i)(TmpCol)) AndAlso CInt(dv(i)(TmpCol)) >= 0 Then
                                     TmpTxt = dv(i)(TmpCol)
                                 Else
                                     TmpTxt = "NULL"
@@ -2318,6 +2318,8 @@ InsertJp:
             OutPutCsv = False
         Finally
             zip = Nothing
+            ' Closes the writer when an error came before its close above.
+            If sr IsNot Nothing Then sr.Close()
 
             ' Cancelling always reports failure, even when the CSV and zip were completed.
             If _canceled Then
@@ -2680,7 +2682,7 @@ InsertJp:
                     Case "MS", "マンション", "ﾏﾝｼｮﾝ"
                         rettype = "1"
                     Case "メゾネット", "ﾒｿﾞﾈｯﾄ"
-                        rettype = "4"
+                        rettype = "3"
                     Case "貸家", "テラス", "ﾃﾗｽ", "戸建", "文化住宅", "Town", "ﾀｳﾝ", "テラスハウス", "ﾃﾗｽﾊｳｽ", "TH"
                         rettype = "4"
                     Case "店舗", "事務所", "店・事", "倉庫", "倉庫", "その他"

@@ -86,6 +86,7 @@ Public Class clsFTPClass
         ' 転送件数の送信
         RaiseEvent ProgressForwarding(Me, New System.EventArgs(), 0, _TotalCount, _CompleteCount)
         _CompleteCount = 0
+        _TotalCount = 0
 
         If ftpinfo.filePath <> String.Empty Then
             _TotalCount += 1
@@ -217,6 +218,7 @@ Public Class clsFTPClass
                 stream.Close()
                 'FTPアップロードステータス取得
                 Thread.Sleep(500)
+                If response IsNot Nothing Then response.Close()
                 response = CType(request.GetResponse(), FtpWebResponse)
                 clsLogger.WarnOut("FTPステータス:" + CStr(response.StatusCode) + " " + response.StatusDescription, Nothing, Nothing, "", 0)
                 If i = 0 Then
@@ -319,6 +321,7 @@ Public Class clsFTPClass
                             stream.Close()
                         End If
 
+                        If retryResponse IsNot Nothing Then retryResponse.Close()
                         retryResponse = CType(retryRequest.GetResponse(), FtpWebResponse)
                         clsLogger.WarnOut("CompulsionMode > FTPステータス:" + CStr(retryResponse.StatusCode) + " " + retryResponse.StatusDescription, Nothing, Nothing, "", 0)
 
@@ -412,7 +415,11 @@ Public Class clsFTPClass
             End Try
         Finally
             If flag = False Then
-                DisconnectFtp(ftpWorker.ftpHost, ftpCredential)
+                Try
+                    DisconnectFtp(ftpWorker.ftpHost, ftpCredential)
+                Catch ex As Exception
+                    clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod().Name + " > FTP切断エラー", ex, Nothing, "", 0)
+                End Try
             Else
                 If _FtpSuccess(0) <> FtpStatus.OK Then
                     _FtpSuccess(0) = FtpStatus.NO_CONNECT
@@ -534,7 +541,7 @@ Public Class clsFTPClass
             Else
                 typeStr = "/sale"
             End If
-            request = CType(WebRequest.Create("http://portal-service.example/manage/chkAccount/" + UserName + "/" + Password + typeStr), HttpWebRequest)
+            request = CType(WebRequest.Create("http://portal-service.example/manage/chkAccount/" + Uri.EscapeDataString(UserName) + "/" + Uri.EscapeDataString(Password) + typeStr), HttpWebRequest)
             request.Credentials = New NetworkCredential(UserName, Password)
             response = CType(request.GetResponse(), HttpWebResponse)
             If response.StatusCode = HttpStatusCode.OK Then
@@ -645,7 +652,11 @@ Public Class clsFTPClass
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod().Name + "CompulsionMode:エラー", Nothing, Nothing, "", 0)
         Finally
             If ftpWorker.ftpHost Is Nothing = False Then
-                DisconnectFtp(ftpWorker.ftpHost, ftpCredential)
+                Try
+                    DisconnectFtp(ftpWorker.ftpHost, ftpCredential)
+                Catch ex As Exception
+                    clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod().Name + " > FTP切断エラー", ex, Nothing, "", 0)
+                End Try
             End If
 
             If request Is Nothing = False Then

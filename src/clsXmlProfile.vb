@@ -253,7 +253,7 @@ Public Class clsXmlProfile
     Public Sub Open()
         '引数チェック
         If _filePath.Length <= 0 OrElse _xmlRoot.Length <= 0 Then
-            Throw New ArgumentOutOfRangeException("パラメータが不正です。")
+            Throw New ArgumentOutOfRangeException(Nothing, "パラメータが不正です。")
         End If
 
         _xmlDocument = New XmlDocument
@@ -314,7 +314,7 @@ Public Class clsXmlProfile
     Protected Function GetValue() As String
         '引数チェック
         If _filePath.Length <= 0 OrElse _xpathQuery.Length <= 0 OrElse _xmlRoot.Length <= 0 Then
-            Throw New ArgumentOutOfRangeException("パラメータが不正です。")
+            Throw New ArgumentOutOfRangeException(Nothing, "パラメータが不正です。")
         End If
 
         'ドキュメントが存在しない場合はドキュメントを開く
@@ -346,7 +346,7 @@ Public Class clsXmlProfile
     Protected Function SetValue(ByVal Value As String) As Boolean
         '引数チェック
         If _filePath.Length <= 0 OrElse _xpathQuery.Length <= 0 OrElse _xmlRoot.Length <= 0 Then
-            Throw New ArgumentOutOfRangeException("パラメータが不正です。")
+            Throw New ArgumentOutOfRangeException(Nothing, "パラメータが不正です。")
         End If
 
         'ドキュメントが存在しない場合はドキュメントを開く
@@ -371,6 +371,7 @@ Public Class clsXmlProfile
 
             node.InnerText = Value
             _xmlDocument.Save(_filePath)
+            Return True
 
         Catch ex As Exception
             Throw ex

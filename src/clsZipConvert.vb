@@ -24,6 +24,7 @@ Public Class clsZipConvert
             If aryDir.Length = 0 Then
                 '対象ファイルが1つも存在しなかったとき
                 MsgBox("ファイルが存在しません！" & vbCrLf & "作成したCSVファイル、または画像ファイルが無い場合、出力は出来ません。", MsgBoxStyle.Exclamation, "ファイルが見つかりません")
+                Exit Sub
 
             End If
 
@@ -44,8 +45,8 @@ Public Class clsZipConvert
                 For Each strFile In aryDir
                     strFileName = IO.Path.GetFileName(strFile)
                     If strFileName <> "" Then
-                        'ZIPファイルにファイルを追加
-                        zip.AddFile(strFile, "")
+                        'ZIPファイルにファイルを追加(サブフォルダのファイルはそのフォルダに置く)
+                        zip.AddFile(strFile, IO.Path.GetDirectoryName(strFile).Substring((mdlDataBox._ApplicationPath & "\melritia\MelritiaCsvData").Length))
                     End If
                 Next
 
@@ -56,6 +57,7 @@ Public Class clsZipConvert
 
         Catch ex As Exception
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod.Name, ex, Nothing, "", 0)
+            Throw
 
         End Try
     End Sub

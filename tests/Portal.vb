@@ -50,7 +50,7 @@ Friend Module Portal
         Global.WelleNor.My.MySettings.Default("FtpHost") = FtpHost
     End Sub
 
-    Private Function FreePort() As Integer
+    Friend Function FreePort() As Integer
         Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Dim port = CType(listener.LocalEndpoint, IPEndPoint).Port

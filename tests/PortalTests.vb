@@ -60,6 +60,13 @@ Public Class PortalTests
 
         Using form As New AccountSetForm
             form.Show()
+            ' A save whose database step throws is reported.
+            ExecuteSql("ALTER TABLE MST_LOGIN_ACCOUNT RENAME TO MST_LOGIN_ACCOUNT_KEPT")
+            Dim failed = Answer("アカウント設定画面", "OK")
+            form.btnSave.PerformClick()
+            Assert.True(failed.Result)
+            ExecuteSql("ALTER TABLE MST_LOGIN_ACCOUNT_KEPT RENAME TO MST_LOGIN_ACCOUNT")
+
             Dim updated = Answer("更新完了", "OK")
             form.btnSave.PerformClick()
             Assert.True(updated.Result)
@@ -134,9 +141,12 @@ Public Class PortalTests
                 Assert.Contains(",""駐車場あり, 角部屋"",", lines(1))
                 Assert.Contains(",""""""駅近"""""",", lines(1))
                 Using parser As New FileIO.TextFieldParser(csvPath, Encoding.GetEncoding("Shift_JIS")) With {.Delimiters = {","}}
-                    Dim columns = parser.ReadFields().Length
+                    Dim header = parser.ReadFields()
                     While Not parser.EndOfData
-                        Assert.Equal(columns, parser.ReadFields().Length)
+                        Dim fields = parser.ReadFields()
+                        Assert.Equal(header.Length, fields.Length)
+                        ' Listing 102's empty second-route minutes.
+                        If fields(Array.IndexOf(header, "StockNumber")) = "102" Then Assert.Equal("NULL", fields(Array.IndexOf(header, "Bus2")))
                     End While
                 End Using
                 Assert.Contains(",102,", lines(2))
@@ -156,6 +166,8 @@ Public Class PortalTests
                 Assert.True(File.Exists(Path.Combine(FtpRoot, User & ".end")))
 
                 CallPrivate(form, "WriteDB", dtRecord)
+                ' The output and the history write closed the database they opened.
+                Assert.Equal(0, DatabaseHandles())
                 Using db As New DBBukkenRecord
                     Assert.Equal(4, db.GetMaxBukkenRecordId())
                     Assert.Equal("写真1", db.GetBukkenRecord(101, 1).ImgPhoto_Pict)
@@ -176,6 +188,10 @@ Public Class PortalTests
         Dim result() As Integer = Nothing
         Call New clsFTPClass().FtpUploadEx(result, upload)
         Assert.NotEqual(0, result(0))
+
+        ' A server that can't be reached: the check before the upload comes back all the same.
+        upload.ftpHost = "ftp://127.0.0.1:" & FreePort() & "/"
+        Call New clsFTPClass().chkUpdFileExist(upload)
         Assert.False(File.Exists(Path.Combine(FtpRoot, User & ".end")) AndAlso File.ReadAllText(Path.Combine(FtpRoot, User & ".zip")) = "zip")
     End Sub
 

@@ -16,12 +16,20 @@ Public Class StartupFilesTests
     End Sub
 
     <Fact>
-    Public Sub ListingCsvIsReadWithItsRows()
+    Public Sub ListingCsvIsReadWithItsRowsAndALineTooLongFailsTheRead()
         Dim dt = mdlDataBox.DataReadProc(SampleCsv)
         Assert.Equal(3, dt.Rows.Count)
         Assert.Equal(101, dt.Rows(0)("物件番号"))
         Assert.Equal("住所2一丁目", dt.Rows(0)("住所2"))
         Assert.Equal("ペット可, 楽器不可", dt.Rows(0)("特記事項"))
+        ' Listing 102 has no second route: its minutes field is empty.
+        Assert.Equal(DBNull.Value, dt.Rows(1)("バス2"))
+
+        Dim sjis = Text.Encoding.GetEncoding("Shift_JIS")
+        Dim lines = File.ReadAllLines(SampleCsv, sjis)
+        Dim csv = Path.Combine(Folder, "C_WelleNor.csv")
+        File.WriteAllLines(csv, {lines(0), lines(1) & ",""余分"""}, sjis)
+        Assert.ThrowsAny(Of Exception)(Sub() mdlDataBox.DataReadProc(csv))
     End Sub
 
     <Fact>

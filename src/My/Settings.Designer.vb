@@ -70,6 +70,26 @@ Namespace My
                 Return CType(Me("FtpHost"), String)
             End Get
         End Property
+
+        '''<summary>賃貸版の FTP アカウント rentportal のパスワード</summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("YOUR_FTP_PASSWORD")> _
+        Public ReadOnly Property RentFtpPassword() As String
+            Get
+                Return CType(Me("RentFtpPassword"), String)
+            End Get
+        End Property
+
+        '''<summary>売買版の FTP アカウント saleportal のパスワード</summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("YOUR_FTP_PASSWORD")> _
+        Public ReadOnly Property SaleFtpPassword() As String
+            Get
+                Return CType(Me("SaleFtpPassword"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
