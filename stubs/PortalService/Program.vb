@@ -49,8 +49,10 @@ Module Program
                     answer = "Not Found"
                 End If
                 Console.WriteLine(requestLine & " -> " & status)
+                ' Reached as a proxy, the client reads Proxy-Connection, not Connection, to know that
+                ' this connection is not reused.
                 Send(stream, "HTTP/1.1 " & status & vbCrLf & challenge & "Content-Type: text/plain" & vbCrLf &
-                     "Content-Length: " & answer.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & answer)
+                     "Content-Length: " & answer.Length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf & answer)
             End Using
         Loop
     End Sub
