@@ -140,7 +140,7 @@ Public Class DatabaseTests
     Public Sub WrongDatabasePasswordIsRefusedAndAFailedPasswordChangeLeavesTheFileFree()
         ' The OleDb connection as the program is built with it.
         Dim connectionType = GetType(DBWrapper).Assembly.GetType("System.Data.OleDb.OleDbConnection")
-        Dim settings = Global.WelleNor.My.Settings.OleDbConnection.Replace("@DataSource@", Path.Combine(Folder, "melritia", "db", "WelleNorDB.mdb"))
+        Dim settings = Global.WelleNor.My.Settings.OleDbConnection.Replace("@DataSource@", DatabaseFile)
         Dim wrong = Activator.CreateInstance(connectionType)
         wrong.ConnectionString = settings.Replace("@Password@", "wrong")
         Assert.ThrowsAny(Of Exception)(Sub() wrong.Open())

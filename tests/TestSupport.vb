@@ -73,7 +73,7 @@ Public MustInherit Class AppFolder
 
     Protected Sub New()
         Directory.CreateDirectory(Path.Combine(Folder, "melritia", "db"))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "melritia", "db", "WelleNorDB.mdb"), Path.Combine(Folder, "melritia", "db", "WelleNorDB.mdb"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "melritia", "db", "WelleNorDB.mdb"), DatabaseFile)
         mdlDataBox._ApplicationPath = Folder
         clsLogger.LogFilePath = Path.Combine(Folder, "test.log")
     End Sub
@@ -91,7 +91,7 @@ Public MustInherit Class AppFolder
         End Using
     End Sub
 
-    Private ReadOnly Property DatabaseFile As String
+    Protected ReadOnly Property DatabaseFile As String
         Get
             Return Path.Combine(Folder, "melritia", "db", "WelleNorDB.mdb")
         End Get
