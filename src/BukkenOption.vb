@@ -52,7 +52,7 @@ Public Class BukkenOption
       Me.chkPicture.Checked = _Melritia_Picture
 
       '賃貸用
-      If _serviceType = 1 Then
+      If _serviceType = SoftMode.chintai Then
         '表示調整
         Me.lblBtitle.Visible = False
         Me.lblCtitle.Visible = True

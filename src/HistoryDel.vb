@@ -41,7 +41,7 @@ Public Class HistoryDel
             Dim r As Integer
             Dim strTitle As String
 
-            If (_serviceType = 1) Then
+            If _serviceType = SoftMode.chintai Then
 
                 strTitle = "賃貸版"
             Else
@@ -105,7 +105,7 @@ Public Class HistoryDel
             Dim dbk As New DBBukkenRecord(Nothing, Nothing)
 
             ''見出し色を編集
-            If _serviceType = 1 Then
+            If _serviceType = SoftMode.chintai Then
                 Me.lblBtitle.Visible = False
                 Me.lblCtitle.Visible = True
             Else

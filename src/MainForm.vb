@@ -194,11 +194,11 @@ Public Class MainForm
 
             If _OptionSetMode Then
                 Using FrmOption As New BukkenOption
-                    If _intSoftType = 1 Then
-                        FrmOption.ServiceType = 1
+                    If _intSoftType = SoftMode.chintai Then
+                        FrmOption.ServiceType = SoftMode.chintai
 
                     Else
-                        FrmOption.ServiceType = 2
+                        FrmOption.ServiceType = SoftMode.baibai
 
                     End If
 
@@ -510,7 +510,7 @@ Public Class MainForm
             If strPath = String.Empty Then Exit Sub
             Dim filesearchstr As Integer = strPath.LastIndexOfAny({"\"c, "/"c})
             Dim filename As String = strPath.Substring(filesearchstr + 1)
-            If _intSoftType = 1 Then
+            If _intSoftType = SoftMode.chintai Then
                 If Not filename.Equals("C_WelleNor.csv") Then
                     MessageBox.Show("指定のCSVファイルではありません" & vbNewLine & _
                                         "指定のCSVファイルを指定して下さい。", _
@@ -726,14 +726,14 @@ Public Class MainForm
             End If
 
 
-            If _intSoftType = 1 Then
+            If _intSoftType = SoftMode.chintai Then
                 strService = "rentportal"
                 ftppass = My.Settings.RentFtpPassword
-                intService = 1
+                intService = SoftMode.chintai
             Else
                 strService = "saleportal"
                 ftppass = My.Settings.SaleFtpPassword
-                intService = 2
+                intService = SoftMode.baibai
             End If
 
             If DataCreateFinished Then
@@ -806,12 +806,12 @@ Public Class MainForm
 
             'FTPの結果
             Dim blnFTPResult As Boolean = False
-            If ftpcompleteCount(0) = -1 Then
+            If ftpcompleteCount(0) = clsFTPClass.FtpStatus.NOSEND Then
                 blnFTPResult = False
-            ElseIf ftpcompleteCount(0) = -2 Then
+            ElseIf ftpcompleteCount(0) = clsFTPClass.FtpStatus.CANCEL Then
                 blnFTPResult = False
             Else
-                If blnConvertEnd AndAlso ftpcompleteCount(0) = 0 Then
+                If blnConvertEnd AndAlso ftpcompleteCount(0) = clsFTPClass.FtpStatus.OK Then
                     blnFTPResult = True
                 End If
             End If
@@ -1146,12 +1146,12 @@ Public Class MainForm
             Dim culture As New CultureInfo("en-US", True)
             culture.DateTimeFormat.Calendar = New GregorianCalendar
             Dim strRecordDate As String = String.Format(DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss", culture))
-            For SoftType As Integer = 1 To 2
+            For SoftType As Integer = SoftMode.chintai To SoftMode.baibai
                 _cnt = db.GetTodayRecordCount(SoftType, strRecordDate)
-                If SoftType = 1 Then
+                If SoftType = SoftMode.chintai Then
                     cCnt = _cnt
                 End If
-                If SoftType = 2 Then
+                If SoftType = SoftMode.baibai Then
                     bCnt = _cnt
                 End If
             Next
@@ -1189,10 +1189,10 @@ Public Class MainForm
         Me.Enabled = False
 
         Using FrmHDel As New HistoryDel
-            If _intSoftType = 1 Then
-                FrmHDel.ServiceType = 1
+            If _intSoftType = SoftMode.chintai Then
+                FrmHDel.ServiceType = SoftMode.chintai
             Else
-                FrmHDel.ServiceType = 2
+                FrmHDel.ServiceType = SoftMode.baibai
             End If
 
             Dim Result As DialogResult = FrmHDel.ShowDialog()
@@ -1223,7 +1223,7 @@ Public Class MainForm
             End If
 
             Dim priceType As String
-            If intService = 1 Then
+            If intService = SoftMode.chintai Then
                 priceType = "賃貸版"
             Else
                 priceType = "売買版"
@@ -1236,7 +1236,7 @@ Public Class MainForm
             Me.Enabled = False
             Me.Cursor = Cursors.WaitCursor
             Dim url As String
-            If intService = 1 Then
+            If intService = SoftMode.chintai Then
                 System.Diagnostics.Process.Start("http://admin.portal.example/rent/manage/logout")
                 url = "http://admin.portal.example/rent/manage/" & Uri.EscapeDataString(_Melritia_UserName) & "/" & Uri.EscapeDataString(_Melritia_Password)
             Else
@@ -1255,10 +1255,10 @@ Public Class MainForm
 
 
     Private Sub ToolStripDropDownButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripDropDownButton1.Click
-        If _intSoftType = 1 Then
-            Login(1)
+        If _intSoftType = SoftMode.chintai Then
+            Login(SoftMode.chintai)
         Else
-            Login(2)
+            Login(SoftMode.baibai)
         End If
 
     End Sub
@@ -1272,11 +1272,11 @@ Public Class MainForm
         Me.Enabled = False
 
         Using FrmOption As New BukkenOption
-            If _intSoftType = 1 Then
-                FrmOption.ServiceType = 1
+            If _intSoftType = SoftMode.chintai Then
+                FrmOption.ServiceType = SoftMode.chintai
 
             Else
-                FrmOption.ServiceType = 2
+                FrmOption.ServiceType = SoftMode.baibai
 
             End If
 

@@ -202,9 +202,9 @@ Public Class clsCsvOutPut
 
                 '賃貸か売買かを判別
                 If CStr(dv(i)("Soft")) = "C" Then
-                    SoftID = 1
+                    SoftID = SoftMode.chintai
                 Else
-                    SoftID = 2
+                    SoftID = SoftMode.baibai
                 End If
 
                 '更新で改造された場合、その情報を取得
@@ -251,7 +251,7 @@ Public Class clsCsvOutPut
                                         Case "ClientId"
                                             TmpTxt = _Melritia_UserName
                                         Case "DivisionId"
-                                            If SoftID = 1 Then
+                                            If SoftID = SoftMode.chintai Then
                                                 TmpTxt = "4"
                                             Else
                                                 TmpTxt = "NULL"
@@ -276,7 +276,7 @@ Public Class clsCsvOutPut
                             ' "NULL". Sales are always "0".
                             Case "GuarantorFlag"
                                 '"0":なし"1":保証会社のみ""2":保証会社・個人""3":個人連帯保証人"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If dv.Table.Columns.Contains("保証会社利用") Then
                                         Select Case CInt(dv(i)("保証会社利用"))
                                             Case 0
@@ -295,7 +295,7 @@ Public Class clsCsvOutPut
 
                             Case "Guarantor"
 
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If dv.Table.Columns.Contains("保証会社利用料") Then
                                         If Not IsDBNull(dv(i)("保証会社利用料")) Then
                                             If CStr(dv(i)("保証会社利用料")) <> "" Then
@@ -316,7 +316,7 @@ Public Class clsCsvOutPut
 
                             Case "GuarantorName"
 
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If dv.Table.Columns.Contains("保証会社名") Then
                                         If Not IsDBNull(dv(i)("保証会社名")) Then
                                             If CStr(dv(i)("保証会社名")) <> "" Then
@@ -343,7 +343,7 @@ Public Class clsCsvOutPut
                             ' and a price of 0 or less is written as "0".
                             Case "SoldPrice"
                                 TmpTxt = ""
-                                If SoftID <> 1 Then
+                                If SoftID <> SoftMode.chintai Then
                                     If Val(CInt(dv(i)("物件分類"))) Then
                                         If CInt(dv(i)("価格")) > 0 Then
                                             TmpTxt = (dv(i)("価格"))
@@ -360,7 +360,7 @@ Public Class clsCsvOutPut
                             ' written as 他決 and category 3 as 中止. Every other case is "NULL".
                             Case "SoldTerms"
                                 TmpTxt = ""
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     Select Case CInt(dv(i)("物件分類"))
                                         Case 1, 2, 3
                                             TmpTxt = "成約"
@@ -382,7 +382,7 @@ Public Class clsCsvOutPut
 
                             Case "SoldDate"
                                 TmpTxt = ""
-                                If SoftID <> 1 Then
+                                If SoftID <> SoftMode.chintai Then
                                     If dv.Table.Columns.Contains("成約日") Then
                                         If Val(CInt(dv(i)("物件分類"))) Then
                                             If Not IsDBNull(dv(i)("成約日")) Then
@@ -422,14 +422,14 @@ Public Class clsCsvOutPut
                                 TmpTxt = _Melritia_UserName
 
                             Case "DivisionId"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpTxt = "4"
                                 Else
                                     TmpTxt = FuncBaiBai_Bunrui(strSyubetu)
                                 End If
 
                             Case "ClassificationId"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpTxt = FuncType(dv(i)("タイプ"), strSyubetu)
                                 Else
                                     TmpTxt = FuncBaiBai_Syubetu(strSyubetu)
@@ -437,7 +437,7 @@ Public Class clsCsvOutPut
 
                             Case "Price"
 
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("賃料")) > 0 Then
                                         ' Rent is written in units of 10,000. 85000 becomes 8.5,
                                         ' and an amount of 0 or less is written as "0". Sale
@@ -455,14 +455,14 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "DepositFlag"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpTxt = "0"
                                 Else
                                     TmpTxt = "NULL"
                                 End If
 
                             Case "Deposit"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
 
                                     ' The amount and its unit column share the same condition, so
                                     ' both are written or both are "NULL". An amount of 0 with a
@@ -478,7 +478,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "DepositClass"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("敷金")) >= 0 And CStr(dv(i)("敷金単位")) <> "" Then
                                         TmpTxt = dv(i)("敷金単位")
                                     Else
@@ -489,7 +489,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "Guaranty"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("保証金")) >= 0 And CStr(dv(i)("保証金単位")) <> "" Then
                                         TmpTxt = dv(i)("保証金")
                                     Else
@@ -500,7 +500,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "GuarantyClass"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("保証金")) >= 0 And CStr(dv(i)("保証金単位")) <> "" Then
                                         TmpTxt = dv(i)("保証金単位")
                                     Else
@@ -511,7 +511,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "Fee"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("礼金")) >= 0 And CStr(dv(i)("礼金単位")) <> "" Then
                                         TmpTxt = dv(i)("礼金")
                                     Else
@@ -522,7 +522,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "FeeClass"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("礼金")) >= 0 And CStr(dv(i)("礼金単位")) <> "" Then
                                         TmpTxt = dv(i)("礼金単位")
                                     Else
@@ -533,7 +533,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "Charge"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("共益費_管理費")) >= 0 Then
                                         TmpTxt = dv(i)("共益費_管理費")
                                     Else
@@ -544,7 +544,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "InsuranceFlag"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     ' Any of these spellings of "required" in the insurance field
                                     ' sets the flag. A positive premium also sets it when the text
                                     ' does not match.
@@ -565,7 +565,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "InsurancePrice"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("火災保険料")) > 0 Then
                                         TmpTxt = dv(i)("火災保険料")
                                     Else
@@ -576,7 +576,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "LayoutType"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpTxt = FuncMadori(dv(i)("部屋数"), dv(i)("間取"))
                                 Else
                                     ' For sales, 種別 2 gets no room layout code. All other 種別
@@ -596,7 +596,7 @@ Public Class clsCsvOutPut
                                     TmpTxt = "NULL"
                                 Else
 
-                                    If SoftID = 1 Then
+                                    If SoftID = SoftMode.chintai Then
                                         TmpTxt = dv(i)("間取詳細")
                                     Else
                                         If CInt(strSyubetu) = 0 Or CInt(strSyubetu) = 1 Or CInt(strSyubetu) >= 3 Then
@@ -609,7 +609,7 @@ Public Class clsCsvOutPut
 
                                 End If
                             Case "PossessionArea"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("面積㎡")) > 0 Then
                                         TmpTxt = dv(i)("面積㎡")
                                     Else
@@ -624,7 +624,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "Build"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpTxt = FuncBuild(dv(i)("構造"))
                                 Else
                                     If CInt(strSyubetu) <> 2 Then
@@ -635,7 +635,7 @@ Public Class clsCsvOutPut
                                     End If
                                 End If
                             Case "StoryPart"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     ' A floor of 0 or below is written empty.
                                     TmpTxt = ZeroBackkara(dv(i)("階"))
                                 Else
@@ -663,7 +663,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "Basement"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CInt(dv(i)("階迄")) < 0 Then
                                         ' Removes the minus sign from a negative floor count, so
                                         ' -2 becomes 2. Zero and positive values are written
@@ -684,7 +684,7 @@ Public Class clsCsvOutPut
                                     End If
                                 End If
                             Case "Story"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     ' When the total number of floors is missing, the listing's
                                     ' own floor is used as a fallback.
                                     If CInt(dv(i)("階建")) > 0 Then
@@ -746,7 +746,7 @@ Public Class clsCsvOutPut
                                     TmpTxt = "NULL"
                                 End If
                             Case "Direction"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CStr(dv(i)("向き")) <> "" Then
                                         TmpTxt = dv(i)("向き")
                                     Else
@@ -766,7 +766,7 @@ Public Class clsCsvOutPut
                                     TmpTxt = "NULL"
                                 End If
                             Case "Parking"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpCol = "駐車場在否"
                                 Else
                                     If CInt(strSyubetu) = 1 Or CInt(strSyubetu) >= 3 Then
@@ -787,7 +787,7 @@ Public Class clsCsvOutPut
                                     TmpTxt = "NULL"
                                 End If
                             Case "Setback"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpTxt = "NULL"
                                 Else
                                     If dv.Table.Columns.Contains("セットバック") Then
@@ -1447,7 +1447,7 @@ Public Class clsCsvOutPut
                                 TmpTxt = "0"
 
                             Case "Proprietary"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     TmpTxt = "0"
                                 Else
                                     ' Only 種別 3 and 4 produce a non-zero code. All other values
@@ -1462,19 +1462,19 @@ Public Class clsCsvOutPut
 
                                 Select Case sCols(Cols)
                                     Case "AirConditioner"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "エアコン"
                                         Else
                                             TmpCol = ""
                                         End If
                                     Case "NotUnitBath"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "バストイレ別"
                                         Else
                                             TmpCol = ""
                                         End If
                                     Case "Pet"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "ペット可"
                                         Else
                                             If CInt(strSyubetu) = 1 Or CInt(strSyubetu) >= 3 Then
@@ -1484,7 +1484,7 @@ Public Class clsCsvOutPut
                                             End If
                                         End If
                                     Case "MotorcycleP"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "バイク置場有り"
                                         Else
                                             If CInt(strSyubetu) = 1 Or CInt(strSyubetu) >= 3 Then
@@ -1494,7 +1494,7 @@ Public Class clsCsvOutPut
                                             End If
                                         End If
                                     Case "Condominium"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "分譲マンション"
                                         Else
                                             If CInt(strSyubetu) = 1 Or CInt(strSyubetu) >= 3 Then
@@ -1504,7 +1504,7 @@ Public Class clsCsvOutPut
                                             End If
                                         End If
                                     Case "Designers"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "デザイナーズ"
                                         Else
                                             If CInt(strSyubetu) <> 2 Then
@@ -1514,7 +1514,7 @@ Public Class clsCsvOutPut
                                             End If
                                         End If
                                     Case "NewlyBuilt"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "新築"
                                         Else
                                             If CInt(strSyubetu) <> 2 Then
@@ -1524,7 +1524,7 @@ Public Class clsCsvOutPut
                                             End If
                                         End If
                                     Case "Soundproof"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "楽器可"
                                         Else
                                             If CInt(strSyubetu) <> 2 Then
@@ -1534,7 +1534,7 @@ Public Class clsCsvOutPut
                                             End If
                                         End If
                                     Case "SOHO"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "SOHO利用相談"
                                         Else
                                             If CInt(strSyubetu) <> 2 Then
@@ -1544,7 +1544,7 @@ Public Class clsCsvOutPut
                                             End If
                                         End If
                                     Case "Campaign"
-                                        If SoftID = 1 Then
+                                        If SoftID = SoftMode.chintai Then
                                             TmpCol = "キャンペーン対応物件"
                                         Else
                                             If CInt(strSyubetu) <> 2 Then
@@ -1627,7 +1627,7 @@ Public Class clsCsvOutPut
                                 End If
 
                             Case "RoomSuffix"
-                                If SoftID = 1 Then
+                                If SoftID = SoftMode.chintai Then
                                     If CStr(dv(i)("号室")) <> "" Then
                                         TmpTxt = dv(i)("号室")
                                     Else
@@ -1941,7 +1941,7 @@ Public Class clsCsvOutPut
                                 ' Every column without its own case above is "NULL" for rentals.
                                 ' For sales, a column whose condition fails is written empty
                                 ' rather than "NULL", except Yield and Income for 種別 2.
-                                If SoftID = 2 Then
+                                If SoftID = SoftMode.baibai Then
                                     Select Case sCols(Cols)
                                         Case "FloorArea"
                                             If CInt(strSyubetu) = 0 Then

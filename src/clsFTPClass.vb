@@ -536,7 +536,7 @@ Public Class clsFTPClass
         Dim response As HttpWebResponse = Nothing
         Try
             Dim typeStr As String
-            If type = 1 Then
+            If type = SoftMode.chintai Then
                 typeStr = "/rent"
             Else
                 typeStr = "/sale"
@@ -564,7 +564,7 @@ Public Class clsFTPClass
         Dim Data As System.Collections.Specialized.NameValueCollection = New System.Collections.Specialized.NameValueCollection()
         Try
             Dim typeStr As String
-            If type = 1 Then
+            If type = SoftMode.chintai Then
                 typeStr = "R"
             Else
                 typeStr = "S"

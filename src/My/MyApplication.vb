@@ -78,10 +78,10 @@ Partial Class MyApplication
                     If System.Text.RegularExpressions.Regex.IsMatch(fleObj.Name, strFileChk) Then
                         Dim strfirstletter As String = fleObj.Name.ToLower.Substring(0, 1)
                         If strfirstletter = "c" Then
-                            mdlDataBox._intSoftType = 1
+                            mdlDataBox._intSoftType = SoftMode.chintai
                             Exit For
                         ElseIf strfirstletter = "b" Then
-                            mdlDataBox._intSoftType = 2
+                            mdlDataBox._intSoftType = SoftMode.baibai
                             Exit For
                         End If
                     End If
@@ -118,20 +118,20 @@ Partial Class MyApplication
                 '---コマンドによるソフトの区別判断(2016/12/03)
                 Select Case strStart
                     Case "ce"
-                        mdlDataBox._intSoftType = 1
+                        mdlDataBox._intSoftType = SoftMode.chintai
                     Case "ch"
-                        mdlDataBox._intSoftType = 1
+                        mdlDataBox._intSoftType = SoftMode.chintai
                         mdlDataBox._HpOutputMode = True
                     Case "cs"
-                        mdlDataBox._intSoftType = 1
+                        mdlDataBox._intSoftType = SoftMode.chintai
                         mdlDataBox._OptionSetMode = True
                     Case "be"
-                        mdlDataBox._intSoftType = 2
+                        mdlDataBox._intSoftType = SoftMode.baibai
                     Case "bh"
-                        mdlDataBox._intSoftType = 2
+                        mdlDataBox._intSoftType = SoftMode.baibai
                         mdlDataBox._HpOutputMode = True
                     Case "bs"
-                        mdlDataBox._intSoftType = 2
+                        mdlDataBox._intSoftType = SoftMode.baibai
                         mdlDataBox._OptionSetMode = True
                     ' An unknown switch leaves _intSoftType unchanged. Unlike the standalone path,
                     ' no startup error is raised.
