@@ -37,7 +37,6 @@ Public Class AccountSetForm
         ' This local hides the field, so the values loaded at startup are not changed by a save.
         Dim _mstAccountInfo As clsAccountMast
         _dbAccountMast = New DBAccountMast(Nothing, Nothing)
-        _mstAccountInfo = New clsAccountMast()
 
         '認証の為インスアンス化
         Dim objAuthenticate As New clsFTPClass

@@ -176,8 +176,7 @@ Public Class BukkenOption
 
           For i = 0 To UBound(_strGazou)
             strCol = "画像" & (i + 1)
-            _dtMelritiaLayout.NewRow()
-            _dtMelritiaLayout.Rows.Add(strCol, String.Empty, _strGazou(i).ToString)
+            _dtMelritiaLayout.Rows.Add(strCol, String.Empty, _strGazou(i))
           Next
 
         End If
@@ -221,10 +220,7 @@ Public Class BukkenOption
           Case Else
             strCol = "写真" & (j - 2)
         End Select
-        With dtS
-          dtS.NewRow()
-          dtS.Rows.Add(strCol)
-        End With
+        dtS.Rows.Add(strCol)
 
       Next
 
@@ -307,15 +303,13 @@ Public Class BukkenOption
     ' Selects the first row whose strColName cell equals strValue and scrolls it into view. With
     ' no match the selection is left as it was.
     For Each dgr As DataGridViewRow In dgv.Rows
-      For Each dgr1 As DataGridViewRow In dgv.Rows
-        If dgr.Cells(strColName).Value.ToString() = strValue Then
-          If Not dgr.Displayed Then
-            dgv.FirstDisplayedScrollingRowIndex = dgr.Index
-          End If
-          dgr.Selected = True
-          Exit Sub
+      If dgr.Cells(strColName).Value.ToString() = strValue Then
+        If Not dgr.Displayed Then
+          dgv.FirstDisplayedScrollingRowIndex = dgr.Index
         End If
-      Next dgr1
+        dgr.Selected = True
+        Exit Sub
+      End If
     Next dgr
 
   End Sub

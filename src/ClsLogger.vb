@@ -312,7 +312,7 @@ Public Class clsLogger
                     End If
 
                     sb.WriteLine("No:" + cnt.ToString)
-                    sb.WriteLine(e.GetType.Name.ToString)
+                    sb.WriteLine(e.GetType.Name)
                     sb.WriteLine("(呼び出しスタック)" + e.Source)
                     sb.WriteLine("(内部メッセージ  )" + e.Message)
 
@@ -350,7 +350,7 @@ Public Class clsLogger
         Catch exCatch
             ' Formatting never throws to the caller. On failure only this text and the type name
             ' of the failing exception are returned.
-            ret = "例外情報の取得に失敗しました" + vbCrLf + exCatch.GetType.Name.ToString
+            ret = "例外情報の取得に失敗しました" + vbCrLf + exCatch.GetType.Name
         End Try
 
         Return ret

@@ -243,27 +243,27 @@ Public Class DBBukkenRecord
         ' The image dates below use the same culture and format. Changing the pattern changes the
         ' text stored for every record, so UpdateBukkenRecord and InsertBukkenRecord must stay in
         ' step.
-        RECORD_DATE = String.Format(RecordInfo.RECORD_DATE.ToString("yyyy/MM/dd", ci))
+        RECORD_DATE = RecordInfo.RECORD_DATE.ToString("yyyy/MM/dd", ci)
         Dim ImgPhoto_Date As String       '日付変換
-        ImgPhoto_Date = String.Format(RecordInfo.ImgPhoto_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgPhoto_Date = RecordInfo.ImgPhoto_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgLayout_Date As String       '日付変換
-        ImgLayout_Date = String.Format(RecordInfo.ImgLayout_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgLayout_Date = RecordInfo.ImgLayout_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc1_Date As String       '日付変換
-        ImgEtc1_Date = String.Format(RecordInfo.ImgEtc1_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc1_Date = RecordInfo.ImgEtc1_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc2_Date As String       '日付変換
-        ImgEtc2_Date = String.Format(RecordInfo.ImgEtc2_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc2_Date = RecordInfo.ImgEtc2_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc3_Date As String       '日付変換
-        ImgEtc3_Date = String.Format(RecordInfo.ImgEtc3_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc3_Date = RecordInfo.ImgEtc3_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc4_Date As String       '日付変換
-        ImgEtc4_Date = String.Format(RecordInfo.ImgEtc4_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc4_Date = RecordInfo.ImgEtc4_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc5_Date As String       '日付変換
-        ImgEtc5_Date = String.Format(RecordInfo.ImgEtc5_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc5_Date = RecordInfo.ImgEtc5_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc6_Date As String       '日付変換
-        ImgEtc6_Date = String.Format(RecordInfo.ImgEtc6_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc6_Date = RecordInfo.ImgEtc6_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc7_Date As String       '日付変換
-        ImgEtc7_Date = String.Format(RecordInfo.ImgEtc7_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc7_Date = RecordInfo.ImgEtc7_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc8_Date As String       '日付変換
-        ImgEtc8_Date = String.Format(RecordInfo.ImgEtc8_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc8_Date = RecordInfo.ImgEtc8_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
 
 
         ' SOFT_ID, BUKKEN_NO and STATE are not written. Only the dates and image names change, for
@@ -322,25 +322,25 @@ Public Class DBBukkenRecord
         ci = New CultureInfo("en-US", True)
         ci.DateTimeFormat.Calendar = New GregorianCalendar()
         Dim ImgPhoto_Date As String       '日付変換
-        ImgPhoto_Date = String.Format(RecordInfo.ImgPhoto_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgPhoto_Date = RecordInfo.ImgPhoto_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgLayout_Date As String       '日付変換
-        ImgLayout_Date = String.Format(RecordInfo.ImgLayout_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgLayout_Date = RecordInfo.ImgLayout_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc1_Date As String       '日付変換
-        ImgEtc1_Date = String.Format(RecordInfo.ImgEtc1_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc1_Date = RecordInfo.ImgEtc1_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc2_Date As String       '日付変換
-        ImgEtc2_Date = String.Format(RecordInfo.ImgEtc2_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc2_Date = RecordInfo.ImgEtc2_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc3_Date As String       '日付変換
-        ImgEtc3_Date = String.Format(RecordInfo.ImgEtc3_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc3_Date = RecordInfo.ImgEtc3_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc4_Date As String       '日付変換
-        ImgEtc4_Date = String.Format(RecordInfo.ImgEtc4_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc4_Date = RecordInfo.ImgEtc4_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc5_Date As String       '日付変換
-        ImgEtc5_Date = String.Format(RecordInfo.ImgEtc5_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc5_Date = RecordInfo.ImgEtc5_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc6_Date As String       '日付変換
-        ImgEtc6_Date = String.Format(RecordInfo.ImgEtc6_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc6_Date = RecordInfo.ImgEtc6_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc7_Date As String       '日付変換
-        ImgEtc7_Date = String.Format(RecordInfo.ImgEtc7_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc7_Date = RecordInfo.ImgEtc7_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
         Dim ImgEtc8_Date As String       '日付変換
-        ImgEtc8_Date = String.Format(RecordInfo.ImgEtc8_Date.ToString("yyyy/MM/dd HH:mm:ss", ci))
+        ImgEtc8_Date = RecordInfo.ImgEtc8_Date.ToString("yyyy/MM/dd HH:mm:ss", ci)
 
         sql.AppendLine("INSERT ")
         sql.AppendLine("INTO RECORD_TABLE( ")

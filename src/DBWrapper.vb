@@ -455,7 +455,7 @@ Public MustInherit Class DBWrapper
         Catch ex As Exception
             ' The error is shown and swallowed; callers are not told that the open failed.
             MessageBox.Show("エラー番号:" & Err.Number.ToString & vbCrLf & _
-                  "エラー情報:" & ex.Message.ToString, "DB接続エラー", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                  "エラー情報:" & ex.Message, "DB接続エラー", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
     End Sub
 
@@ -535,7 +535,7 @@ Public MustInherit Class DBWrapper
 
         Catch ex As Exception
             MsgBox("エラー番号:" & Err.Number & vbCrLf & _
-            "エラー情報:" & ex.Message.ToString & vbCrLf & _
+            "エラー情報:" & ex.Message & vbCrLf & _
             "上記エラーをお問い合わせ下さい", MsgBoxStyle.Exclamation, "システムエラー")
             Return False
         Finally

@@ -17,7 +17,7 @@ Public Class MainForm
     Private Function GetProjectionCompleteTime(ByVal totalCount As Long, count As Long, totalTime As Long) As Double
 
         ''基本時間
-        Dim elapsed As Double = CType(totalTime, Double) / CType(count, Double)
+        Dim elapsed As Double = totalTime / count
 
         Return elapsed * (totalCount - count)
 
@@ -1002,11 +1002,7 @@ Public Class MainForm
 
             For rIndex = 0 To _dt.Rows.Count - 1
 
-                Dim strCommand As String = ""
-
-                strCommand = "BUKKEN_NO=?"
-
-                oledbcommand.CommandText = "SELECT * FROM RECORD_TABLE WHERE SOFT_ID=? AND " & strCommand
+                oledbcommand.CommandText = "SELECT * FROM RECORD_TABLE WHERE SOFT_ID=? AND BUKKEN_NO=?"
                 oledbcommand.Parameters.Clear()
                 oledbcommand.Parameters.AddWithValue("SOFT_ID", mode)
                 oledbcommand.Parameters.AddWithValue("BUKKEN_NO", CInt(_dt.Rows(rIndex).Item("物件番号")))
@@ -1069,10 +1065,10 @@ Public Class MainForm
                     Dim culture As New CultureInfo("en-US", True)
                     culture.DateTimeFormat.Calendar = New GregorianCalendar
 
-                    Dim strRecordDate As String = String.Format(DateTime.Now.ToString("yyyy/MM/dd", culture))
+                    Dim strRecordDate As String = DateTime.Now.ToString("yyyy/MM/dd", culture)
                     With recordOne
                         .RECORD_ID = intBukkenRecordID
-                        .SOFT_ID = CType(dtRecord(rIndex).SOFT_ID, Integer)
+                        .SOFT_ID = dtRecord(rIndex).SOFT_ID
                         .BUKKEN_NO = bukkenNo
                         .RECORD_DATE = DateTime.ParseExact(strRecordDate, "yyyy/MM/dd", Nothing)
 
@@ -1145,7 +1141,7 @@ Public Class MainForm
         Try
             Dim culture As New CultureInfo("en-US", True)
             culture.DateTimeFormat.Calendar = New GregorianCalendar
-            Dim strRecordDate As String = String.Format(DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss", culture))
+            Dim strRecordDate As String = DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss", culture)
             For SoftType As Integer = SoftMode.chintai To SoftMode.baibai
                 _cnt = db.GetTodayRecordCount(SoftType, strRecordDate)
                 If SoftType = SoftMode.chintai Then

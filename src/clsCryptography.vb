@@ -34,13 +34,13 @@ Public Class clsCryptography
         SymAlg = Nothing
         Select Case prv
             Case EnumCryptoProvider.DES
-                SymAlg = CType(New DESCryptoServiceProvider(), SymmetricAlgorithm)
+                SymAlg = New DESCryptoServiceProvider()
             Case EnumCryptoProvider.RC2
-                SymAlg = CType(New RC2CryptoServiceProvider(), SymmetricAlgorithm)
+                SymAlg = New RC2CryptoServiceProvider()
             Case EnumCryptoProvider.Rijndael
-                SymAlg = CType(New RijndaelManaged(), SymmetricAlgorithm)
+                SymAlg = New RijndaelManaged()
             Case EnumCryptoProvider.TripleDES
-                SymAlg = CType(New TripleDESCryptoServiceProvider(), SymmetricAlgorithm)
+                SymAlg = New TripleDESCryptoServiceProvider()
         End Select
 
         ' Calculating Key and IV from the given key
@@ -79,13 +79,13 @@ Public Class clsCryptography
         SymAlg = Nothing
         Select Case prv
             Case EnumCryptoProvider.DES
-                SymAlg = CType(New DESCryptoServiceProvider(), SymmetricAlgorithm)
+                SymAlg = New DESCryptoServiceProvider()
             Case EnumCryptoProvider.RC2
-                SymAlg = CType(New RC2CryptoServiceProvider(), SymmetricAlgorithm)
+                SymAlg = New RC2CryptoServiceProvider()
             Case EnumCryptoProvider.Rijndael
-                SymAlg = CType(New RijndaelManaged(), SymmetricAlgorithm)
+                SymAlg = New RijndaelManaged()
             Case EnumCryptoProvider.TripleDES
-                SymAlg = CType(New TripleDESCryptoServiceProvider(), SymmetricAlgorithm)
+                SymAlg = New TripleDESCryptoServiceProvider()
         End Select
 
         ' Calculating Key and IV from the given key

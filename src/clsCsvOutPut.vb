@@ -2340,10 +2340,7 @@ InsertJp:
         Dim dv2 As Data.DataView = New Data.DataView(dt2)
         dv2.RowFilter = "選択=True"
 
-        Dim select1 As String
-        select1 = dv2.Count
-
-        If CInt(select1) > 0 Then
+        If dv2.Count > 0 Then
             SelectCheck = True
         Else
             SelectCheck = False

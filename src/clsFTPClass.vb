@@ -612,7 +612,7 @@ Public Class clsFTPClass
         flag = False
         Try
             '●ファイルパスの設定●'
-            ftpWorker = CType(ftpinfo, FtpInfo)
+            ftpWorker = ftpinfo
             FilePathes(0) = ftpinfo.filePath
             Dim fileName As String = System.IO.Path.GetFileName(ftpWorker.filePath)
             FilePathes(1) = ftpWorker.filePath.Replace(fileName, fileName.ToLower.Replace("zip", "end"))

@@ -388,7 +388,7 @@ Public Class clsXmlProfile
     Protected Function CreateMissingNode(ByVal Root As String, ByVal xPath As String) As XmlNode
         Dim xmlSearchPath As String = Root & "/" & xPath.Replace("\", "/")
 
-        Dim xPathNodes() As String = xmlSearchPath.Split(CChar("/"))
+        Dim xPathNodes() As String = xmlSearchPath.Split("/"c)
         Dim searchQuery As String = String.Empty
         Dim xmlCreateParentNodes As XmlNode = _xmlDocument.SelectSingleNode(_xmlRoot)
 

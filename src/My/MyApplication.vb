@@ -106,9 +106,9 @@ Partial Class MyApplication
                             ' The switch is lower-cased so CE and ce select the same mode. The
                             ' second argument is kept as the file path, and any further ones are
                             ' ignored.
-                            strStart = MyArgs(0).ToString.ToLower()
+                            strStart = MyArgs(0).ToLower()
                         Case 1 '---コマンドによる引数第二番目
-                            mdlDataBox._strFilePath = MyArgs(1).ToString()
+                            mdlDataBox._strFilePath = MyArgs(1)
                         Case Else
                     End Select
                 Next
