@@ -33,17 +33,17 @@ Public Class AccountSetForm
 
         Dim countMst As Integer
         Dim msg As String = String.Empty
-        Dim _dbAccountMast As DBAccountMast
-        ' This local hides the field, so the values loaded at startup are not changed by a save.
-        Dim _mstAccountInfo As clsAccountMast
-        _dbAccountMast = New DBAccountMast(Nothing, Nothing)
+        Dim db As DBAccountMast
+        ' A local, so the values loaded at startup are not changed by a save.
+        Dim loginAccount As clsAccountMast
+        db = New DBAccountMast(Nothing, Nothing)
 
         '認証の為インスアンス化
         Dim objAuthenticate As New clsFTPClass
 
-        _mstAccountInfo = New clsAccountMast()
-        _mstAccountInfo.USER_NAME = txtUserName.Text
-        _mstAccountInfo.USER_PASSWORD = txtUserPassword.Text
+        loginAccount = New clsAccountMast()
+        loginAccount.USER_NAME = txtUserName.Text
+        loginAccount.USER_PASSWORD = txtUserPassword.Text
 
         Try
             ' The form stays disabled while the server check and database write run, so a second
@@ -58,7 +58,7 @@ Public Class AccountSetForm
                 Exit Sub
             End If
 
-            If Not objAuthenticate.chkAuthenticate(_mstAccountInfo.USER_NAME, _mstAccountInfo.USER_PASSWORD) Then
+            If Not objAuthenticate.chkAuthenticate(loginAccount.USER_NAME, loginAccount.USER_PASSWORD) Then
                 MessageBox.Show("ユーザーIDかパスワードが間違っているため認証出来ません。" + vbCrLf & _
                                 "アカウント情報の見直しを行なってください。", "アカウント設定", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtUserName.Select()
@@ -67,15 +67,15 @@ Public Class AccountSetForm
 
             ' A count above zero means a stored account exists and is updated; otherwise a new one
             ' is added.
-            countMst = _dbAccountMast.CheckAccountCount()
+            countMst = db.CheckAccountCount()
 
             If countMst > 0 Then
-                If _dbAccountMast.UpdateAccount(_mstAccountInfo) Then
+                If db.UpdateAccount(loginAccount) Then
                     MessageBox.Show("ログインアカウントを更新しました。", "更新完了", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The remembered login is set only after the database write succeeds, so it
                     ' matches what is stored.
-                    _Melritia_UserName = _mstAccountInfo.USER_NAME
-                    _Melritia_Password = _mstAccountInfo.USER_PASSWORD
+                    _Melritia_UserName = loginAccount.USER_NAME
+                    _Melritia_Password = loginAccount.USER_PASSWORD
                     ' Setting the result closes the dialog with OK. On failure the dialog stays
                     ' open.
                     DialogResult = DialogResult.OK
@@ -84,10 +84,10 @@ Public Class AccountSetForm
                 End If
 
             Else
-                If _dbAccountMast.AddLoginAccount(_mstAccountInfo) Then
+                If db.AddLoginAccount(loginAccount) Then
                     MessageBox.Show("ログインアカウントを登録しました。", "登録完了", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    _Melritia_UserName = _mstAccountInfo.USER_NAME
-                    _Melritia_Password = _mstAccountInfo.USER_PASSWORD
+                    _Melritia_UserName = loginAccount.USER_NAME
+                    _Melritia_Password = loginAccount.USER_PASSWORD
                     DialogResult = DialogResult.OK
                 Else
                     MessageBox.Show("ログインアカウントの登録に失敗しました。", "登録失敗", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -99,11 +99,11 @@ Public Class AccountSetForm
         Finally
             Me.Enabled = True
             Me.Cursor = Cursors.Default
-            _dbAccountMast.DBClose()
-            _dbAccountMast.Dispose()
-            _dbAccountMast = Nothing
-            _mstAccountInfo.Dispose()
-            _mstAccountInfo = Nothing
+            db.DBClose()
+            db.Dispose()
+            db = Nothing
+            loginAccount.Dispose()
+            loginAccount = Nothing
         End Try
     End Sub
 

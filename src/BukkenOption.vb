@@ -16,7 +16,7 @@ Public Class BukkenOption
   Private m_ChkEvent As Boolean                       'チェックイベント
 
   Private _layoutColor As System.Drawing.Color = System.Drawing.Color.Pink    '割付設定カラー
-  Private _defaltColor As System.Drawing.Color = System.Drawing.Color.White    '割付設定カラー
+  Private _defaultColor As System.Drawing.Color = System.Drawing.Color.White    '割付設定カラー
 
   Private _serviceType As Integer                    '''10''' 端末フォーム用サービスタイプ 20130910
 
@@ -444,8 +444,8 @@ Public Class BukkenOption
 
         If .Cells("割付画像").Value.ToString = dgvDream.Rows(intDreamRow).Cells("Dream画像").Value.ToString() Then
           .Cells("割付画像").Value = String.Empty
-          .Cells("さらなり画像").Style.BackColor = _defaltColor
-          .Cells("割付画像").Style.BackColor = _defaltColor
+          .Cells("さらなり画像").Style.BackColor = _defaultColor
+          .Cells("割付画像").Style.BackColor = _defaultColor
         End If
 
       End With
@@ -484,8 +484,8 @@ Public Class BukkenOption
       For i = 0 To dgvBegin.RowCount - 1
         With dgvBegin.Rows(i)
           .Cells("割付画像").Value = String.Empty
-          .Cells("割付画像").Style.BackColor = _defaltColor
-          .Cells("さらなり画像").Style.BackColor = _defaltColor
+          .Cells("割付画像").Style.BackColor = _defaultColor
+          .Cells("さらなり画像").Style.BackColor = _defaultColor
         End With
       Next
     Catch ex As Exception

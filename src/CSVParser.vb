@@ -24,7 +24,7 @@ Public Class ImportDataReader
 
     Protected _fileName As String = String.Empty
     Protected _toArray As ArrayList = Nothing
-    Protected _hasHedingLine As Boolean = True
+    Protected _hasHeadingLine As Boolean = True
     Protected _toTable As DataTable = Nothing
 
     Public Property Delimiters() As String()
@@ -78,12 +78,12 @@ Public Class ImportDataReader
         End Get
     End Property
 
-    Public Property HasHedingLine() As Boolean
+    Public Property HasHeadingLine() As Boolean
         Get
-            Return Me._hasHedingLine
+            Return Me._hasHeadingLine
         End Get
         Set(ByVal value As Boolean)
-            Me._hasHedingLine = value
+            Me._hasHeadingLine = value
         End Set
     End Property
 
@@ -126,7 +126,7 @@ Public Class ImportDataReader
                         ' Without a header line, columns are named "1" to n from the first line's
                         ' field count, and that line is kept as data.
                         If (lineCount = 0) Then
-                            If Me._hasHedingLine = True Then
+                            If Me._hasHeadingLine = True Then
 
                                 'テーブルにデータを登録
                                 For Each column As String In fieldData
@@ -193,21 +193,21 @@ Public Class ImportDataReader
     ''' Returns a name that is not yet in columns. Repeats of "バス" come out as "バス", "バス_1" and
     ''' "バス_1_2", because each round tests the name built by the round before it.
     ''' </summary>
-    Protected Function DuplicationCheckHeader(ByVal columns As DataColumnCollection, ByVal orignal As String, Optional ByVal count As Integer = 0) As String
-        Dim viewName As String = orignal
+    Protected Function DuplicationCheckHeader(ByVal columns As DataColumnCollection, ByVal original As String, Optional ByVal count As Integer = 0) As String
+        Dim viewName As String = original
         If count > 0 Then
-            orignal = orignal & "_" & count.ToString
+            original = original & "_" & count.ToString
         End If
         If (columns.Contains(viewName)) Then
             count = count + 1
-            Return DuplicationCheckHeader(columns, orignal, count)
+            Return DuplicationCheckHeader(columns, original, count)
         Else
             Return viewName
         End If
     End Function
 
     ''' <summary>
-    ''' Each element is the String() of one line, including the header; HasHedingLine is not applied
+    ''' Each element is the String() of one line, including the header; HasHeadingLine is not applied
     ''' here. Errors are logged and passed on to the caller.
     ''' </summary>
     Public Overridable Function ReadToArray() As ArrayList

@@ -93,7 +93,7 @@ Public Class DBAccountMast
         Try
             BeginTransaction()
             ExecuteNonQuery(strSql.ToString)
-            Comit()
+            Commit()
             Return True
         Catch ex As Exception
             RollBack()
@@ -120,7 +120,7 @@ Public Class DBAccountMast
         Try
             BeginTransaction()
             ExecuteNonQuery(strSql.ToString)
-            Comit()
+            Commit()
             Return True
         Catch ex As Exception
             RollBack()

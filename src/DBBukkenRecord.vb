@@ -302,7 +302,7 @@ Public Class DBBukkenRecord
             '//更新実行
             BeginTransaction()
             ExecuteNonQuery(sql.ToString)
-            Comit()
+            Commit()
             UpdateBukkenRecord = True
 
         Catch ex As Exception
@@ -405,7 +405,7 @@ Public Class DBBukkenRecord
             '//挿入実行
             BeginTransaction()
             ExecuteNonQuery(sql.ToString)
-            Comit()
+            Commit()
             InsertBukkenRecord = True
 
         Catch ex As Exception
@@ -468,8 +468,8 @@ Public Class DBBukkenRecord
 
         Try
 
-            ' Relies on the Chkbox column that GetHistryRecord adds. The DataTable that
-            ' GetHistryRecord returns on error has no columns.
+            ' Relies on the Chkbox column that GetHistoryRecord adds. The DataTable that
+            ' GetHistoryRecord returns on error has no columns.
             tblDate.RowFilter = "Chkbox=True"
 
             '//選択行がある場合はトランザクションモードに入る
@@ -502,7 +502,7 @@ Public Class DBBukkenRecord
             Next i
 
             If isTran Then
-                Comit()
+                Commit()
             End If
 
             DelHistory = True
@@ -522,7 +522,7 @@ Public Class DBBukkenRecord
     '' 
     ''引数：①印刷データモード
     ''-------------------------------------------------------------------------
-    Public Function GetHistryRecord(ByVal mode As Integer) As DataTable
+    Public Function GetHistoryRecord(ByVal mode As Integer) As DataTable
 
 
         Dim sql As New StringBuilder                               '//SQL
@@ -569,11 +569,11 @@ Public Class DBBukkenRecord
 
             End While
 
-            GetHistryRecord = tbl
+            GetHistoryRecord = tbl
 
         Catch ex As Exception
             ' On error the returned table is empty and has none of the columns above.
-            GetHistryRecord = New DataTable
+            GetHistoryRecord = New DataTable
         Finally
             ReaderClose()
         End Try

@@ -110,7 +110,7 @@ Public MustInherit Class DBWrapper
 
     'Commit()
     'ペンディング中の変更をコミットし、OleDbTransaction を完了します。
-    Protected Sub Comit()
+    Protected Sub Commit()
         Try
             ' Does nothing when there is no transaction. The completed transaction is released, so
             ' later commands run outside it.
@@ -464,7 +464,7 @@ Public MustInherit Class DBWrapper
     ''' </summary>
     Protected Sub AllClose()
         Try
-            ' Disposing an uncommitted transaction rolls it back, so Comit must run before
+            ' Disposing an uncommitted transaction rolls it back, so Commit must run before
             ' AllClose if the changes are to be kept.
             If Not _oleDbTran Is Nothing Then _oleDbTran.Dispose()
             If Not _oleDbReader Is Nothing Then _oleDbReader.Close()

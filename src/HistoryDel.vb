@@ -10,7 +10,7 @@ Public Class HistoryDel
     ''' <summary>背景色(レイアウト色)</summary>
     Private _layoutColor As Color = Color.Pink
     ''' <summary>背景色(デフォルト色)</summary>
-    Private _defaltColor As Color = Color.White
+    Private _defaultColor As Color = Color.White
 
     ''' <summary>サービスタイプ(1:賃貸)</summary>
     Private _serviceType As Integer
@@ -32,7 +32,7 @@ Public Class HistoryDel
     ''' 履歴削除
     ''' </summary>
     ''' <returns>成否</returns>
-    Private Function DelHistory(ByRef flgCansel As Boolean) As Boolean
+    Private Function DelHistory(ByRef flgCancel As Boolean) As Boolean
 
         Dim rtn As Boolean
         Dim kc As New DBBukkenRecord(Nothing, Nothing)
@@ -69,8 +69,8 @@ Public Class HistoryDel
                 If r = vbNo Then
 
                     ''キャンセル
-                    flgCansel = True
-                    ' Returns True on cancel, so the caller reads flgCansel, not the return value,
+                    flgCancel = True
+                    ' Returns True on cancel, so the caller reads flgCancel, not the return value,
                     ' to skip reloading the grid.
                     Return True
 
@@ -114,14 +114,14 @@ Public Class HistoryDel
             End If
 
             '' データ取得
-            _dt = dbk.GetHistryRecord(_serviceType)
+            _dt = dbk.GetHistoryRecord(_serviceType)
             txtNo.Select()
 
             ''DATAGRIDをセットする
             grdBukken.DataSource = _dt
 
             With grdBukken
-                ' Column names must match those returned by GetHistryRecord. An unknown name
+                ' Column names must match those returned by GetHistoryRecord. An unknown name
                 ' yields Nothing, and the exception is shown by the Catch below.
                 .Columns("Chkbox").HeaderText = "選択"
                 .Columns("RECORD_ID").HeaderText = "ID"
@@ -282,21 +282,21 @@ Public Class HistoryDel
         Try
 
             Dim dbk As New DBBukkenRecord(Nothing, Nothing)
-            Dim flgCansel As Boolean
+            Dim flgCancel As Boolean
 
             Me.Cursor = Cursors.WaitCursor
 
             ''出力履歴を削除
-            If DelHistory(flgCansel) = True Then
+            If DelHistory(flgCancel) = True Then
 
             End If
 
             ''キャンセルされない場合
-            If flgCansel = False Then
+            If flgCancel = False Then
 
                 ' The reload runs whenever the user did not cancel, even if the delete failed or
                 ' nothing was checked. Rebinding the grid also clears every check box.
-                _dt = dbk.GetHistryRecord(_serviceType)
+                _dt = dbk.GetHistoryRecord(_serviceType)
 
                 If _dt.Rows.Count = 0 Then
 

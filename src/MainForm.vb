@@ -23,27 +23,27 @@ Public Class MainForm
 
     End Function
 
-    Public Shared Function ToUnitTime(ByVal milisecond As Long) As String
+    Public Shared Function ToUnitTime(ByVal millisecond As Long) As String
 
-        Dim elapsedtime As Double = milisecond / 1000
+        Dim elapsedtime As Double = millisecond / 1000
 
         If elapsedtime <= 60 Then
             Return String.Format("{0} 秒", CType(elapsedtime, Long).ToString("#0"))
         End If
 
-        Dim elapsedminits As Long = CType(elapsedtime, Long) \ 60
+        Dim elapsedminutes As Long = CType(elapsedtime, Long) \ 60
         Dim elapsedseconds As Long = CType(elapsedtime, Long) Mod 60
-        If elapsedminits <= 60 Then
+        If elapsedminutes <= 60 Then
             If elapsedseconds > 0 Then
-                Return String.Format("{0} 分 {1} 秒", elapsedminits.ToString("#0"), elapsedseconds.ToString("#0"))
+                Return String.Format("{0} 分 {1} 秒", elapsedminutes.ToString("#0"), elapsedseconds.ToString("#0"))
             Else
-                Return String.Format("{0} 分", elapsedminits.ToString("#0"))
+                Return String.Format("{0} 分", elapsedminutes.ToString("#0"))
             End If
         End If
-        Dim elapsedhours As Long = elapsedminits \ 60
-        elapsedminits = elapsedminits Mod 60
-        If elapsedminits > 0 Then
-            Return String.Format("{0} 時間 {1} 分", elapsedhours.ToString("#0"), elapsedminits.ToString("#0"))
+        Dim elapsedhours As Long = elapsedminutes \ 60
+        elapsedminutes = elapsedminutes Mod 60
+        If elapsedminutes > 0 Then
+            Return String.Format("{0} 時間 {1} 分", elapsedhours.ToString("#0"), elapsedminutes.ToString("#0"))
         End If
 
         Return String.Format("{0} 時間", elapsedhours.ToString("#0"))
@@ -187,7 +187,7 @@ Public Class MainForm
 
             Me.Text = "＠dream-WelleNor"
 
-            If Not Me.InitLoingAccount Then
+            If Not Me.InitLoginAccount Then
                 'アプリケーションを終了させ、戻る
                 Environment.Exit(1)
             End If
@@ -223,7 +223,7 @@ Public Class MainForm
                         If DataGridView2.RowCount <> 0 Then
                             SelectToolButton2.Text = "リセット"
                         End If
-                        EnaleControls(True)
+                        EnableControls(True)
                         Application.DoEvents()
                         OutputPortal()
                     Else
@@ -250,7 +250,7 @@ Public Class MainForm
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function InitLoingAccount() As Boolean
+    Private Function InitLoginAccount() As Boolean
         Dim db As DBAccountMast = New DBAccountMast(Nothing, Nothing)
         Dim loginaccount As clsAccountMast = Nothing
         Try
@@ -336,7 +336,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub EnaleControls(ByVal flag As Boolean)
+    Private Sub EnableControls(ByVal flag As Boolean)
         DataGridView2.Enabled = flag
         開くToolStripMenuItem.Enabled = flag
         openToolButton.Enabled = flag
@@ -432,7 +432,7 @@ Public Class MainForm
         Try
             'ファイルパスの設定
             ToolStripLabel5.Text = "読込ファイル名:" & strPath
-            EnaleControls(False)
+            EnableControls(False)
             dt = DataReadProc(strPath)
             dt = DataConvert(dt)
 
@@ -527,11 +527,11 @@ Public Class MainForm
             End If
 
             ReadFile(strPath)
-            EnaleControls(True)
+            EnableControls(True)
 
         Catch ex As Exception
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod.Name, ex, Nothing, "", 0)
-            EnaleControls(True)
+            EnableControls(True)
             ClearControl()
             MessageBox.Show(ex.Message, "ファイル選択エラー", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
@@ -658,7 +658,7 @@ Public Class MainForm
         Dim strHashCode As String = String.Empty
         Dim strService As String
         Dim ftppass As String
-        Dim FtpHspassiverInfo As clsFTPClass.FtpInfo = Nothing
+        Dim ftpInfo As clsFTPClass.FtpInfo = Nothing
         Dim intService As Integer
         Dim elapsedWatch = New Stopwatch()
         Dim blnConvertEnd As Boolean
@@ -737,14 +737,14 @@ Public Class MainForm
             End If
 
             If DataCreateFinished Then
-                FtpHspassiverInfo.ftpHost = My.Settings.FtpHost
-                FtpHspassiverInfo.filePath = _ApplicationPath & "\melritia\zip\" & _Melritia_UserName & ".zip"
-                FtpHspassiverInfo.ftpName = strService
-                FtpHspassiverInfo.ftpPassWord = ftppass
-                FtpHspassiverInfo.soft = intService
-                _clsFtp.chkUpdFileExist(FtpHspassiverInfo)
+                ftpInfo.ftpHost = My.Settings.FtpHost
+                ftpInfo.filePath = _ApplicationPath & "\melritia\zip\" & _Melritia_UserName & ".zip"
+                ftpInfo.ftpName = strService
+                ftpInfo.ftpPassWord = ftppass
+                ftpInfo.soft = intService
+                _clsFtp.chkUpdFileExist(ftpInfo)
             Else
-                FtpHspassiverInfo.soft = intService
+                ftpInfo.soft = intService
             End If
 
             elapsedWatch.Start()
@@ -797,7 +797,7 @@ Public Class MainForm
             Dim ftpcompleteCount() As Integer = Nothing
             'FTP転送処理
             clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod.Name & "_FTP転送開始", Nothing, Nothing, "", 0)
-            _clsFtp.FtpUploadEx(ftpcompleteCount, FtpHspassiverInfo)
+            _clsFtp.FtpUploadEx(ftpcompleteCount, ftpInfo)
 
             System.Threading.Thread.Sleep(500)
 
@@ -1135,7 +1135,7 @@ Public Class MainForm
     ''' 今日のデータレコードの件数を取得する
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub todayRecprdCount(ByRef cCnt As Long, ByRef bCnt As Long)
+    Private Sub todayRecordCount(ByRef cCnt As Long, ByRef bCnt As Long)
         Dim db As New DBBukkenRecord(Nothing, Nothing)
         Dim _cnt As Integer
         Try

@@ -155,7 +155,7 @@ Public Class clsCsvOutPut
         Dim blnAddress As Boolean
         Dim blnStation1 As Boolean, blnStation2 As Boolean, blnStation3 As Boolean
         Dim blnbusWalk1 As Boolean, blnbusWalk2 As Boolean, blnbusWalk3 As Boolean
-        Dim blnSpecil As Boolean
+        Dim blnSpecial As Boolean
         Dim blnPicture As Boolean
         Dim TmpTxt As String = String.Empty
 
@@ -180,7 +180,7 @@ Public Class clsCsvOutPut
         blnbusWalk1 = _Melritia_BusWalk1
         blnbusWalk2 = _Melritia_BusWalk2
         blnbusWalk3 = _Melritia_BusWalk3
-        blnSpecil = _Melritia_Tokkizikou
+        blnSpecial = _Melritia_Tokkizikou
         blnPicture = _Melritia_Picture
 
         Dim sCols() As String = Split(CSVHEADER, ",")
@@ -2091,7 +2091,7 @@ Public Class clsCsvOutPut
                                         Case "Notice"
                                             ' _Melritia_Tokkizikou blanks the notice. The |\\|
                                             ' token is turned back into a double quote.
-                                            If CStr(dv(i)("特記事項")) <> "" And blnSpecil = False Then
+                                            If CStr(dv(i)("特記事項")) <> "" And blnSpecial = False Then
                                                 TmpTxt = dv(i)("特記事項")
                                                 TmpTxt = Replace(TmpTxt, "|\\|", """") & ""
                                             Else
@@ -2305,15 +2305,15 @@ InsertJp:
         Catch ex As Exception
             clsLogger.WarnOut(Reflection.MethodInfo.GetCurrentMethod.Name, ex)
             MsgBox(ex.Message)
-            Dim Prosescode As String
+            Dim ProcessCode As String
             If ProcessMode = 0 Then
-                Prosescode = "ヘッダ作成時"
+                ProcessCode = "ヘッダ作成時"
             ElseIf ProcessMode = 1 Then
-                Prosescode = "賃貸版情報作成時"
+                ProcessCode = "賃貸版情報作成時"
             ElseIf ProcessMode = 2 Then
-                Prosescode = "売買版情報作成時"
+                ProcessCode = "売買版情報作成時"
             Else
-                Prosescode = "Zip圧縮時"
+                ProcessCode = "Zip圧縮時"
             End If
             OutPutCsv = False
         Finally

@@ -98,7 +98,7 @@ Public Class clsFTPClass
     End Function
 
     Private Sub TransTaskEx(ByVal ftpInfoObject As Object)
-        Dim FilePathes(1) As String
+        Dim FilePaths(1) As String
         Dim i As Integer
         Dim flag As Boolean
         Dim ftpCredential As NetworkCredential = Nothing
@@ -110,7 +110,7 @@ Public Class clsFTPClass
         Dim buff(1023) As Byte
         Dim buffsize As Integer
         Dim transfer As String = String.Empty
-        Dim sufix As String = String.Empty
+        Dim suffix As String = String.Empty
         Dim ftpWorker As FtpInfo = New FtpInfo()
         Dim retStr As String
         Dim reTry As Integer
@@ -119,14 +119,14 @@ Public Class clsFTPClass
         Try
             ftpWorker = CType(ftpInfoObject, FtpInfo)
             '●ファイルパスの設定●'
-            FilePathes(0) = ftpWorker.filePath
+            FilePaths(0) = ftpWorker.filePath
             Dim fileName As String = System.IO.Path.GetFileName(ftpWorker.filePath)
-            FilePathes(1) = ftpWorker.filePath.Replace(fileName, fileName.ToLower.Replace("zip", "end"))
+            FilePaths(1) = ftpWorker.filePath.Replace(fileName, fileName.ToLower.Replace("zip", "end"))
 
             'Endファイルがなかったら作成
-            If IO.File.Exists(FilePathes(1)) = False Then
-                IO.File.Create(FilePathes(1)).Close()
-                Dim writer As New IO.StreamWriter(FilePathes(1), False, System.Text.Encoding.GetEncoding("utf-8"))
+            If IO.File.Exists(FilePaths(1)) = False Then
+                IO.File.Create(FilePaths(1)).Close()
+                Dim writer As New IO.StreamWriter(FilePaths(1), False, System.Text.Encoding.GetEncoding("utf-8"))
                 writer.Write(System.IO.Path.GetFileNameWithoutExtension(fileName) + ":" + CStr(DateTime.Now))
                 writer.Close()
             End If
@@ -135,12 +135,12 @@ Public Class clsFTPClass
 
             '------- ftp 通信 -------'
             ftpCredential = New NetworkCredential(ftpWorker.ftpName, ftpWorker.ftpPassWord)
-            flag = DelEndFile(FilePathes(1), ftpCredential, ftpWorker.ftpHost) '重複転送防止のため絶対にEndファイルを削除する
+            flag = DelEndFile(FilePaths(1), ftpCredential, ftpWorker.ftpHost) '重複転送防止のため絶対にEndファイルを削除する
             If flag = True Then 'flag = True -> Endファイル削除中にエラー発生 送信処理終了
                 Exit Try
             End If
 
-            For i = 0 To UBound(FilePathes)
+            For i = 0 To UBound(FilePaths)
                 If i = 0 Then
                     clsLogger.WarnOut(System.Reflection.MethodBase.GetCurrentMethod().Name + "_ZIPファイル転送開始", Nothing, Nothing, "", 0)
                 Else
@@ -148,9 +148,9 @@ Public Class clsFTPClass
                 End If
                 System.Windows.Forms.Application.DoEvents()
 
-                fileName = FilePathes(i)
+                fileName = FilePaths(i)
                 transfer = String.Empty
-                sufix = System.IO.Path.GetExtension(fileName)
+                suffix = System.IO.Path.GetExtension(fileName)
 
                 '● URIの設定●'
                 transfer = ftpWorker.ftpHost + System.IO.Path.GetFileName(fileName)
@@ -177,7 +177,7 @@ Public Class clsFTPClass
 
                 'アップロード開始
                 transfer = String.Empty
-                Dim velume As Long = 0
+                Dim volume As Long = 0
                 Try
                     'ファイルを開く
                     stream = request.GetRequestStream()
@@ -207,8 +207,8 @@ Public Class clsFTPClass
                     stream.Write(buff, 0, buffsize)
 
                     'カウントアップ
-                    velume = velume + buffsize
-                    transfer = System.IO.Path.GetFileName(fileName) + "     " + CStr(velume) + "/" + CStr(fstream.Length) + " Byte"
+                    volume = volume + buffsize
+                    transfer = System.IO.Path.GetFileName(fileName) + "     " + CStr(volume) + "/" + CStr(fstream.Length) + " Byte"
                     'イベント発行
                     RaiseEvent ProgressTransferInfo(Me, New System.EventArgs(), transfer)
                 End While
@@ -253,7 +253,7 @@ Public Class clsFTPClass
                 retryCredential = New NetworkCredential(ftpWorker.ftpName, ftpWorker.ftpPassWord)
                 For reTry = 0 To 1
                     'zip送り、日付指定Endファイルを送る
-                    serverUri = New Uri(ftpWorker.ftpHost + System.IO.Path.GetFileName(If(reTry = 0, FilePathes(0), FilePathes(1))))
+                    serverUri = New Uri(ftpWorker.ftpHost + System.IO.Path.GetFileName(If(reTry = 0, FilePaths(0), FilePaths(1))))
                     retryRequest = CType(WebRequest.Create(serverUri), FtpWebRequest)
                     If reTry = 0 Then
                         With retryRequest
@@ -287,10 +287,10 @@ Public Class clsFTPClass
                     Try
                         If reTry = 1 Then
                             transfer = String.Empty
-                            Dim retryVelume As Integer = 0
+                            Dim retryVolume As Integer = 0
                             'ファイルを開く
                             stream = retryRequest.GetRequestStream() 'Endファイルを強制的に発信
-                            fstream = New FileStream(FilePathes(1), FileMode.Open, FileAccess.Read)
+                            fstream = New FileStream(FilePaths(1), FileMode.Open, FileAccess.Read)
                             'すべて逐次読みで転送
                             Dim retryBuff(1023) As Byte
                             Dim retryBufferSize As Integer = 0
@@ -310,8 +310,8 @@ Public Class clsFTPClass
                                 stream.Write(retryBuff, 0, retryBufferSize)
 
                                 'カウントアップ
-                                retryVelume = retryVelume + retryBufferSize
-                                transfer = System.IO.Path.GetFileName(FilePathes(1)) + "     " + CStr(retryVelume) + "/" + CStr(fstream.Length) + " Byte"
+                                retryVolume = retryVolume + retryBufferSize
+                                transfer = System.IO.Path.GetFileName(FilePaths(1)) + "     " + CStr(retryVolume) + "/" + CStr(fstream.Length) + " Byte"
                                 'イベント発行
                                 RaiseEvent ProgressTransferInfo(Me, New System.EventArgs(), transfer)
                             End While
@@ -345,7 +345,7 @@ Public Class clsFTPClass
                             Dim retryResponse2 As FtpWebResponse = Nothing
                             retryCredential2 = New NetworkCredential(ftpWorker.ftpName, ftpWorker.ftpPassWord)
                             '2. Endファイルがある場合はEndファイルがあるならSizeコマンド成功、エラー起きたら削除
-                            serverUri = New Uri(ftpWorker.ftpHost + System.IO.Path.GetFileName(FilePathes(1)))
+                            serverUri = New Uri(ftpWorker.ftpHost + System.IO.Path.GetFileName(FilePaths(1)))
                             retryRequest2 = CType(WebRequest.Create(serverUri), FtpWebRequest)
                             With retryRequest2
                                 'Endファイル転送
@@ -595,7 +595,7 @@ Public Class clsFTPClass
         '****************************
         '変数の定義'
         '****************************
-        Dim FilePathes(1) As String
+        Dim FilePaths(1) As String
         Dim i As Integer
         Dim flag As Boolean = False
         Dim reTry As Integer = 0
@@ -605,7 +605,7 @@ Public Class clsFTPClass
         Dim response As FtpWebResponse = Nothing
 
         Dim transfer As String = String.Empty
-        Dim sufix As String = String.Empty
+        Dim suffix As String = String.Empty
         Dim serverUri As Uri
         Dim retStr As String
 
@@ -613,12 +613,12 @@ Public Class clsFTPClass
         Try
             '●ファイルパスの設定●'
             ftpWorker = ftpinfo
-            FilePathes(0) = ftpinfo.filePath
+            FilePaths(0) = ftpinfo.filePath
             Dim fileName As String = System.IO.Path.GetFileName(ftpWorker.filePath)
-            FilePathes(1) = ftpWorker.filePath.Replace(fileName, fileName.ToLower.Replace("zip", "end"))
+            FilePaths(1) = ftpWorker.filePath.Replace(fileName, fileName.ToLower.Replace("zip", "end"))
             'Endがなかったら作成
-            If IO.File.Exists(FilePathes(1)) = False Then
-                IO.File.Create(FilePathes(1)).Close()
+            If IO.File.Exists(FilePaths(1)) = False Then
+                IO.File.Create(FilePaths(1)).Close()
             End If
             fileName = String.Empty
 
@@ -626,7 +626,7 @@ Public Class clsFTPClass
             reTry = 0
             For reTry = 0 To 1
                 'zip送り、日付指定Endファイルを送る
-                serverUri = New Uri(ftpWorker.ftpHost + System.IO.Path.GetFileName(If(reTry = 0, FilePathes(0), FilePathes(1))))
+                serverUri = New Uri(ftpWorker.ftpHost + System.IO.Path.GetFileName(If(reTry = 0, FilePaths(0), FilePaths(1))))
                 request = CType(WebRequest.Create(serverUri), FtpWebRequest)
                 With request
                     'ユーザー名とパスワードを設定

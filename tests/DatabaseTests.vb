@@ -114,7 +114,7 @@ Public Class DatabaseTests
     Public Sub HistoryDeleteThatFailsPartWayIsRolledBackAndTheDialogSaysSo()
         Insert(Record(1, 1, 101))
         Using db As New DBBukkenRecord
-            Dim history = db.GetHistryRecord(1)
+            Dim history = db.GetHistoryRecord(1)
             history.Rows(0)("Chkbox") = True
             history.Rows.Add(True, 2, DBNull.Value, DateTime.Today)
             Assert.False(db.DelHistory(1, history))

@@ -12,9 +12,9 @@ Partial Class MyApplication
                                   ByVal e As StartupEventArgs) Handles Me.Startup
 
         '--exeファイルのあるパスを取得する
-        Dim pass As String = System.Reflection.Assembly.GetExecutingAssembly().Location
+        Dim exePath As String = System.Reflection.Assembly.GetExecutingAssembly().Location
         '--exeファイルのあるディレクトリを取得する
-        Dim strPath As String = System.IO.Path.GetDirectoryName(pass)
+        Dim strPath As String = System.IO.Path.GetDirectoryName(exePath)
 
         '---初期設定
         Dim objxml As clsxml
